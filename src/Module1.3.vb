@@ -3,7 +3,6 @@ Imports System
 Imports System.IO
 Imports System.Windows.Forms
 Partial Module Module1
-    Public str_xxmc As String
     Public Function yn_hf(ByVal str_xxmc As String) As Boolean
         '输入：str_xxmc字符串：需要绘制到印章图片上并与授权图片比对的字符串，返回值：true表示ok，false表示失败
         Dim b_blue As Bitmap
@@ -16,14 +15,14 @@ Partial Module Module1
         Dim pix1 As Color
         Dim pix2 As Color
         If File.Exists(Application.StartupPath & "\permission.bin") Then
-            b_blue = Image.FromFile(Application.StartupPath & "\permission.bin")
+            b_blue = Image.FromFile(Path.Combine(Application.StartupPath, "permission.bin"))
         Else
             yn = False
             Return yn
         End If
 
 
-        Dim img1 As Image = Image.FromFile(Application.StartupPath & "\seal.bin")
+        Dim img1 As Image = Image.FromFile(Path.Combine(Application.StartupPath, "seal.bin"))
         Dim pc As New PictureBox
         pc.Width = img1.Width
         pc.Height = img1.Height
