@@ -34,7 +34,7 @@ Partial Public Class MDIParent1
             ' Rebuilds the folder of the chosen file by rejoining every segment except the last.
             ' For "D:\data\a.ctb" the loop yields "\D:\data", and the next step drops the leading
             ' "\" to give "D:\data".
-            Dim S() As String = path_open.Split("\"c)
+            Dim S() As String = path_open.Split("\"c, "/"c)
             s1 = ""
             For i = 0 To S.Length - 2
                 s1 = s1 + "\" + S(i)
@@ -332,7 +332,7 @@ Partial Public Class MDIParent1
         If OFD1.ShowDialog = Windows.Forms.DialogResult.OK Then
 
             path_open = OFD1.FileName
-            Dim S() As String = path_open.Split("\"c)
+            Dim S() As String = path_open.Split("\"c, "/"c)
             s1 = ""
             For i = 0 To S.Length - 2
                 s1 = s1 + "\" + S(i)
