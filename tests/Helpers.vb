@@ -111,3 +111,26 @@ Friend Module Program
         End Get
     End Property
 End Module
+
+''' <summary>The timetable screen as a user works it.</summary>
+Friend Module Screen
+    Public Sub ChooseClass(ByVal bj As String)
+        Forms.Frm_main.ComboBox1.SelectedIndex = Forms.Frm_main.ComboBox1.Items.IndexOf(bj)
+    End Sub
+
+    ''' <summary>Right-clicks a period and picks a course from the list that pops up.</summary>
+    Public Sub Place(ByVal period As String, ByVal course As String)
+        RightClick(period)
+        Dim dgv As DataGridView = Forms.Frm_main.dgv_kc
+        dgv.CurrentCell = dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value & "" = course).Cells(0)
+        UI.Invoke(dgv, "OnClick", EventArgs.Empty)
+    End Sub
+
+    Public Sub RightClick(ByVal period As String)
+        UI.Invoke(Forms.Frm_main.Controls(period), "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
+    End Sub
+
+    Public Function Slot(ByVal period As String) As String
+        Return Forms.Frm_main.Controls(period).Text
+    End Function
+End Module
