@@ -95,8 +95,9 @@ Partial Module Module1
     End Function
 
     ''' <summary>
-    ''' A recordset's rows as a DataTable. Each column takes the type of its first non-null value,
-    ''' so a BIT column is Boolean and shows as check boxes in a grid.
+    ''' A recordset's rows as a DataTable of unchanged rows, as a data adapter fills it. Each column
+    ''' takes the type of its first non-null value, so a BIT column is Boolean and shows as check
+    ''' boxes in a grid.
     ''' </summary>
     Public Function RsToTable(ByVal rs As ADODB.Recordset) As DataTable
         Dim tb As New DataTable
@@ -121,6 +122,7 @@ Partial Module Module1
             tb.Rows.Add(row)
             rs.MoveNext()
         Loop
+        tb.AcceptChanges()
         Return tb
     End Function
 
