@@ -16,7 +16,7 @@ Public Class Frm_bjbg
             Exit Sub
         End If
         If ComboBox1.Items.Contains(new_name) Or rs_param("select * from bjb where 班级名称=?", new_name).RecordCount > 0 Then
-            MsgBox("班级名称“" & new_name & "”已存在！", MsgBoxStyle.Critical, "不能修改")
+            MsgBox("班级名称【" & new_name & "】已存在！", MsgBoxStyle.Critical, "不能修改")
             Exit Sub
         End If
         Dim rs_bj As ADODB.Recordset = rs_param("select * from kczb where 班级名称=?", old_name)
@@ -40,7 +40,7 @@ Public Class Frm_bjbg
             rs.UpdateBatch(ADODB.AffectEnum.adAffectAll)
         Next
         refresh_main(If(Frm_main.ComboBox1.Text = old_name, new_name, Nothing))
-        MsgBox("班级“" & old_name & "”已改为“" & new_name & "”。")
+        MsgBox("班级【" & old_name & "】已改为【" & new_name & "】。")
         Frm_bjbg_Load(Nothing, Nothing)
     End Sub
 End Class

@@ -28,7 +28,7 @@ Partial Module Module1
             Dim key As String = Trim(row.Cells(0).Value & "")
             If key <> "" Then
                 If seen.Contains(key) Then
-                    MsgBox(dgv.Columns(0).HeaderText & "“" & key & "”重复，请修改后再保存！", MsgBoxStyle.Critical, "重复")
+                    MsgBox(dgv.Columns(0).HeaderText & "【" & key & "】重复，请修改后再保存！", MsgBoxStyle.Critical, "重复")
                     Return False
                 End If
                 seen.Add(key)

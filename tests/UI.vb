@@ -26,6 +26,7 @@ Friend Module UI
 
     ''' <summary>Runs act once on the first visible window of type T.</summary>
     Public Sub [When](Of T As Form)(ByVal act As Action(Of T))
+        handled.RemoveWhere(Function(f) TypeOf f Is T)
         steps.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Function(f) TypeOf f Is T, Sub(f) act(CType(f, T))))
     End Sub
 
