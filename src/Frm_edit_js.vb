@@ -50,8 +50,8 @@ Public Class Frm_edit_js
         dt = aClass.MdbMytab("select 教师姓名,简码 from jsxmb")
         Frm_jsbg.DataGridView1.DataSource = dt
         Frm_jsbg.DataGridView1.Columns(0).Width = 50
-        Me.Dispose()
         Me.Close()
+        Me.Dispose()
 
     End Sub
 End Class
