@@ -6,6 +6,7 @@ Imports System.Reflection
 ''' further modal window leaves the timer free to answer it.
 ''' </summary>
 Friend Module UI
+    ''' <summary>Message box texts, and the error of any step that failed (its window is closed).</summary>
     Public Messages As New List(Of String)
     Public Answers As New Queue(Of String)
     Private ReadOnly steps As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
@@ -57,7 +58,14 @@ Friend Module UI
             If s.Key IsNot Nothing Then
                 steps.Remove(s)
                 handled.Add(f)
-                f.BeginInvoke(New Action(Sub() s.Value.Invoke(f)))
+                f.BeginInvoke(New Action(Sub()
+                                             Try
+                                                 s.Value.Invoke(f)
+                                             Catch ex As Exception
+                                                 Messages.Add("STEP FAILED: " & ex.ToString())
+                                                 f.Close()
+                                             End Try
+                                         End Sub))
             End If
         Next
         handled.RemoveWhere(Function(f) f.IsDisposed OrElse Not f.Visible)
