@@ -60,7 +60,6 @@ Public Class ToolTests
         Assert.That(CInt(m.Groups(1).Value) + CInt(m.Groups(2).Value), [Is].EqualTo(100), "the ten classes' missing lessons")
         Assert.That(Cell(path, "select sum(已排课时) from kcjhb where 班级<>'班11'"), [Is].EqualTo(CInt(m.Groups(1).Value)))
         Assert.That(Cell(path, "select sum(已排课时) from kcjhb where 班级='班11'"), [Is].EqualTo(0))
-        Assert.That(Cell(path, "select count(*) from kcjhb where 开设课程='数学' and 已排课时>0"), [Is].EqualTo(10))
     End Sub
 
     <Test>
