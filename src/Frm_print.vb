@@ -17,25 +17,29 @@ Public Class Frm_print
         Dim name As String = If(str_print_pass = "班级", "班级：" & Frm_main.ComboBox1.Text, "姓名：" & Frm_main.ComboBox2.Text)
         Dim suffix As String = If(str_print_pass = "班级", "", "/教师")
         Dim f_title As New Font("黑体", 16), f_text As New Font("宋体", 9)
-        Dim x0 As Single = e.MarginBounds.Left, y As Single = e.MarginBounds.Top
+        ' Laid out in points, the unit in which text is placed on Mono's printer pages (the margins
+        ' come in hundredths of an inch).
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        Dim x0 As Single = e.MarginBounds.Left * 0.72F, y As Single = e.MarginBounds.Top * 0.72F
         e.Graphics.DrawString(Frm_main.Label1.Text, f_title, Brushes.Black, x0, y)
-        y += 40
+        y += 36
         e.Graphics.DrawString(name & "    学年学期：" & Frm_main.TextBox1.Text & "    执行时间：" & Frm_main.TextBox2.Text, f_text, Brushes.Black, x0, y)
-        y += 25
-        Dim w As Single = e.MarginBounds.Width / tb.Columns.Count, h As Single = 40
+        y += 29
+        Dim w As Single = e.MarginBounds.Width * 0.72F / tb.Columns.Count, h As Single = 29
         For r As Integer = -1 To tb.Rows.Count - 1
             For c As Integer = 0 To tb.Columns.Count - 1
                 Dim text As String = tb.Columns(c).ColumnName
                 If r >= 0 Then text = Frm_main.Controls.Item(tb.Rows(r)(0) & "/" & tb.Columns(c).ColumnName & If(c = 0, "", suffix)).Text
-                Dim cell As New RectangleF(x0 + c * w, y + (r + 1) * h, w, h)
-                e.Graphics.DrawRectangle(Pens.Black, cell.X, cell.Y, cell.Width, cell.Height)
-                e.Graphics.DrawString(text, f_text, Brushes.Black, cell)
+                e.Graphics.DrawRectangle(Pens.Black, x0 + c * w, y + (r + 1) * h, w, h)
+                e.Graphics.DrawString(text, f_text, Brushes.Black, x0 + c * w + 3, y + (r + 1) * h + 3)
             Next
         Next
         e.Graphics.DrawString("打印时间：" & Date.Now.ToString("yyyy-MM-dd HH:mm:ss"), f_text, Brushes.Black, x0, y + (tb.Rows.Count + 1) * h + 10)
     End Sub
 
+    ''' <summary>Prints to the default printer; the preview leaves its own controller on the document.</summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        PrintDocument1.PrintController = New StandardPrintController
         PrintDocument1.Print()
     End Sub
 
