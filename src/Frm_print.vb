@@ -17,15 +17,16 @@ Public Class Frm_print
         Dim name As String = If(str_print_pass = "班级", "班级：" & Frm_main.ComboBox1.Text, "姓名：" & Frm_main.ComboBox2.Text)
         Dim suffix As String = If(str_print_pass = "班级", "", "/教师")
         Dim f_title As New Font("黑体", 16), f_text As New Font("宋体", 9)
-        ' Laid out in points, the unit in which text is placed on Mono's printer pages (the margins
-        ' come in hundredths of an inch).
-        e.Graphics.PageUnit = GraphicsUnit.Point
-        Dim x0 As Single = e.MarginBounds.Left * 0.72F, y As Single = e.MarginBounds.Top * 0.72F
+        ' Mono places text on a printer page in points but lines in hundredths of an inch, so the
+        ' page is laid out in points there; the preview keeps hundredths of an inch for both.
+        Dim k As Single = If(PrintDocument1.PrintController.IsPreview, 1.0F, 0.72F)
+        If k < 1 Then e.Graphics.PageUnit = GraphicsUnit.Point
+        Dim x0 As Single = e.MarginBounds.Left * k, y As Single = e.MarginBounds.Top * k
         e.Graphics.DrawString(Frm_main.Label1.Text, f_title, Brushes.Black, x0, y)
-        y += 36
+        y += 50 * k
         e.Graphics.DrawString(name & "    学年学期：" & Frm_main.TextBox1.Text & "    执行时间：" & Frm_main.TextBox2.Text, f_text, Brushes.Black, x0, y)
-        y += 29
-        Dim w As Single = e.MarginBounds.Width * 0.72F / tb.Columns.Count, h As Single = 29
+        y += 40 * k
+        Dim w As Single = e.MarginBounds.Width * k / tb.Columns.Count, h As Single = 40 * k
         For r As Integer = -1 To tb.Rows.Count - 1
             For c As Integer = 0 To tb.Columns.Count - 1
                 Dim text As String = tb.Columns(c).ColumnName
