@@ -12,4 +12,11 @@ Public Class Frm_jsbg
             Frm_edit_js.ShowDialog()
         End If
     End Sub
+
+    ''' <summary>Writes the link text into each row, which Mono does not take from the column.</summary>
+    Private Sub DataGridView1_DataBindingComplete(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewBindingCompleteEventArgs) Handles DataGridView1.DataBindingComplete
+        For Each row As DataGridViewRow In DataGridView1.Rows
+            row.Cells(0).Value = "修改"
+        Next
+    End Sub
 End Class
