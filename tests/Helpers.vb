@@ -20,7 +20,7 @@ End Class
 
 ''' <summary>Timetables made through the program's own 新建 and entry steps, for the tests to work on.</summary>
 Friend Module Timetable
-    Public Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "kb-tests")
+    Public Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "kb-tests-" & Process.GetCurrentProcess().Id)
     Private template As String
 
     ''' <summary>新建 from the menu, with the default week (Sunday to Friday, four mornings, two afternoons).</summary>

@@ -66,4 +66,17 @@ Public Class StartTests
         Assert.That(Forms.MDIParent1.ToolStripMenuItem2.Enabled And Forms.MDIParent1.打开ToolStripMenuItem.Enabled And Not Forms.MDIParent1.关闭ToolStripMenuItem.Enabled)
         Assert.That(Application.OpenForms.OfType(Of 排课系统.Frm_main).Any(), [Is].False)
     End Sub
+
+    <Test>
+    Public Sub Toolbar_opens_and_closes_a_timetable()
+        Dim path As String = Make("toolbar", confirm:=False)
+        CloseAll()
+        UI.FileAnswer(Forms.MDIParent1.OFD1, path)
+        Forms.MDIParent1.ToolStripButton1.PerformClick()
+        Assert.That(UI.WaitFor(Function() Forms.Frm_main.Visible), "timetable screen")
+        Assert.That(Forms.MDIParent1.ToolStripButton6.Enabled And Not Forms.MDIParent1.ToolStripButton1.Enabled)
+        Forms.MDIParent1.ToolStripButton6.PerformClick()
+        Assert.That(Application.OpenForms.OfType(Of 排课系统.Frm_main).Any(), [Is].False)
+        Assert.That(Forms.MDIParent1.ToolStripButton1.Enabled And Forms.MDIParent1.ToolStripButton3.Enabled)
+    End Sub
 End Class
