@@ -11,6 +11,6 @@ Public Class Frm_bj
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        If DGV.CurrentRow IsNot Nothing AndAlso Not DGV.CurrentRow.IsNewRow Then DGV.Rows.Remove(DGV.CurrentRow)
+        RemoveRow(DGV)
     End Sub
 End Class

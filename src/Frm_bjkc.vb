@@ -8,11 +8,7 @@ Public Class Frm_bjkc
 
     ''' <summary>Shows the chosen class's plan from kcjhb, in the order of 序号.</summary>
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
-        Dim tb As DataTable = rs_table("select 开设课程,任课教师,周课时,场地限制 from kcjhb where 班级='" & Replace(ComboBox1.Text, "'", "''") & "' order by 序号")
-        For Each r As DataRow In tb.Rows
-            If Not Column2.Items.Contains(r(1) & "") Then Column2.Items.Add(r(1) & "")
-        Next
-        TbToRows(DGV, tb)
+        PlanToRows(DGV, rs_table("select 开设课程,任课教师,周课时,场地限制 from kcjhb where 班级=? order by 序号", ComboBox1.Text))
     End Sub
 
     ''' <summary>
@@ -28,16 +24,7 @@ Public Class Frm_bjkc
             rs.MoveNext()
         Loop
         For Each row As DataGridViewRow In DGV.Rows
-            If Trim(row.Cells(0).Value & "") <> "" Then
-                rs.AddNew()
-                rs.Update("序号", row.Index + 1)
-                rs.Update("班级", ComboBox1.Text)
-                rs.Update("开设课程", Trim(row.Cells(0).Value & ""))
-                rs.Update("任课教师", row.Cells(1).Value & "")
-                rs.Update("周课时", CInt(row.Cells(2).Value))
-                rs.Update("已排课时", 0)
-                rs.Update("场地限制", row.Cells(3).Value & "")
-            End If
+            If Trim(row.Cells(0).Value & "") <> "" Then AddPlanRow(rs, ComboBox1.Text, row)
         Next
         rs.UpdateBatch(ADODB.AffectEnum.adAffectAll)
         MsgBox("保存完成！")
@@ -49,6 +36,6 @@ Public Class Frm_bjkc
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        If DGV.CurrentRow IsNot Nothing AndAlso Not DGV.CurrentRow.IsNewRow Then DGV.Rows.Remove(DGV.CurrentRow)
+        RemoveRow(DGV)
     End Sub
 End Class

@@ -12,11 +12,7 @@ Public Class Frm_bjkcbg
     ''' cannot be edited; removing the row removes the course.
     ''' </summary>
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
-        Dim tb As DataTable = rs_table("select 开设课程,任课教师,周课时,场地限制,已排课时 from kcjhb where 班级=? order by 序号", ComboBox1.Text)
-        For Each r As DataRow In tb.Rows
-            If Not Column2.Items.Contains(r(1) & "") Then Column2.Items.Add(r(1) & "")
-        Next
-        TbToRows(DGV, tb)
+        PlanToRows(DGV, rs_table("select 开设课程,任课教师,周课时,场地限制,已排课时 from kcjhb where 班级=? order by 序号", ComboBox1.Text))
         For Each row As DataGridViewRow In DGV.Rows
             If Not row.IsNewRow Then
                 row.Tag = row.Cells(0).Value & ""
@@ -89,14 +85,7 @@ Public Class Frm_bjkcbg
         Loop
         For Each row As DataGridViewRow In DGV.Rows
             If row.Tag Is Nothing AndAlso Trim(row.Cells(0).Value & "") <> "" Then
-                rs_jh.AddNew()
-                rs_jh.Update("序号", row.Index + 1)
-                rs_jh.Update("班级", bj)
-                rs_jh.Update("开设课程", Trim(row.Cells(0).Value & ""))
-                rs_jh.Update("任课教师", row.Cells(1).Value & "")
-                rs_jh.Update("周课时", CInt(row.Cells(2).Value))
-                rs_jh.Update("已排课时", 0)
-                rs_jh.Update("场地限制", row.Cells(3).Value & "")
+                AddPlanRow(rs_jh, bj, row)
                 If row.Cells(1).Value & "" <> "公共" And row.Cells(1).Value & "" <> "" Then js_row(row.Cells(1).Value & "", True)
             End If
         Next
@@ -109,6 +98,6 @@ Public Class Frm_bjkcbg
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        If DGV.CurrentRow IsNot Nothing AndAlso Not DGV.CurrentRow.IsNewRow Then DGV.Rows.Remove(DGV.CurrentRow)
+        RemoveRow(DGV)
     End Sub
 End Class

@@ -51,6 +51,35 @@ Partial Module Module1
         Return True
     End Function
 
+    ''' <summary>Removes the grid's current row, unless it is the row for new entries.</summary>
+    Public Sub RemoveRow(ByVal dgv As DataGridView)
+        If dgv.CurrentRow IsNot Nothing AndAlso Not dgv.CurrentRow.IsNewRow Then dgv.Rows.Remove(dgv.CurrentRow)
+    End Sub
+
+    ''' <summary>
+    ''' Shows a class's plan in a plan grid; a teacher of the plan that is not among the 任课教师
+    ''' choices joins them, so the grid can show it.
+    ''' </summary>
+    Public Sub PlanToRows(ByVal dgv As DataGridView, ByVal tb As DataTable)
+        Dim col As DataGridViewComboBoxColumn = dgv.Columns(1)
+        For Each r As DataRow In tb.Rows
+            If Not col.Items.Contains(r(1) & "") Then col.Items.Add(r(1) & "")
+        Next
+        TbToRows(dgv, tb)
+    End Sub
+
+    ''' <summary>Adds a plan grid row to kcjhb for a class: 序号 is the row number, 已排课时 starts at 0.</summary>
+    Public Sub AddPlanRow(ByVal rs As ADODB.Recordset, ByVal bj As String, ByVal row As DataGridViewRow)
+        rs.AddNew()
+        rs.Update("序号", row.Index + 1)
+        rs.Update("班级", bj)
+        rs.Update("开设课程", Trim(row.Cells(0).Value & ""))
+        rs.Update("任课教师", row.Cells(1).Value & "")
+        rs.Update("周课时", CInt(row.Cells(2).Value))
+        rs.Update("已排课时", 0)
+        rs.Update("场地限制", row.Cells(3).Value & "")
+    End Sub
+
     ''' <summary>Fills a grid whose columns are named as the table's from the rows of a query.</summary>
     Public Sub TbToRows(ByVal dgv As DataGridView, ByVal tb As DataTable)
         dgv.Rows.Clear()

@@ -12,17 +12,9 @@ Public Class ChangeTests
         Place("星期一/上午3", "班会")
     End Sub
 
-    Private Sub Change(Of T As Form)(ByVal menu As ToolStripMenuItem, ByVal act As Action(Of T))
-        UI.When(Of T)(Sub(f)
-                          act(f)
-                          f.Close()
-                      End Sub)
-        menu.PerformClick()
-    End Sub
-
     <Test>
     Public Sub Timetable_info_is_stored_and_shown_and_a_short_school_name_is_refused()
-        Change(Of 排课系统.Frm_xnxq)(Forms.MDIParent1.ToolStripMenuItem4,
+        Use(Of 排课系统.Frm_xnxq)(Forms.MDIParent1.ToolStripMenuItem4,
             Sub(f)
                 f.TextBox1.Text = "三中"
                 f.Button1.PerformClick()
@@ -40,7 +32,7 @@ Public Class ChangeTests
     <Test>
     Public Sub A_teacher_renamed_from_the_list_is_renamed_everywhere()
         Dim shown As Object = Nothing
-        Change(Of 排课系统.Frm_jsbg)(Forms.MDIParent1.教师姓名修改ToolStripMenuItem,
+        Use(Of 排课系统.Frm_jsbg)(Forms.MDIParent1.教师姓名修改ToolStripMenuItem,
             Sub(f)
                 Dim row As Integer = f.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(1).Value = "教师1").Index
                 UI.When(Of 排课系统.Frm_edit_js)(Sub(ed)
@@ -58,7 +50,7 @@ Public Class ChangeTests
 
     <Test>
     Public Sub A_renamed_class_follows_in_every_table_and_an_empty_or_taken_name_is_refused()
-        Change(Of 排课系统.Frm_bjbg)(Forms.MDIParent1.班级异动ToolStripMenuItem,
+        Use(Of 排课系统.Frm_bjbg)(Forms.MDIParent1.班级异动ToolStripMenuItem,
             Sub(f)
                 f.ComboBox1.SelectedIndex = f.ComboBox1.Items.IndexOf("班01")
                 f.Button1.PerformClick()
@@ -78,7 +70,7 @@ Public Class ChangeTests
     Public Sub A_changed_plan_keeps_both_timetables_and_the_counts_in_step()
         Dim db As New Class1 With {.path_kb = path}
         db.MdbMyUpdata("insert into jsxmb(教师姓名,简码) values('新老师','xls')")
-        Change(Of 排课系统.Frm_bjkcbg)(Forms.MDIParent1.班级课程异动ToolStripMenuItem,
+        Use(Of 排课系统.Frm_bjkcbg)(Forms.MDIParent1.班级课程异动ToolStripMenuItem,
             Sub(f)
                 f.ComboBox1.SelectedIndex = f.ComboBox1.Items.IndexOf("班01")
                 Assert.That(f.DGV.Rows(0).Cells(4).Value, [Is].EqualTo(1))
@@ -101,7 +93,7 @@ Public Class ChangeTests
     Public Sub A_course_given_to_a_busy_teacher_is_refused_and_nothing_changes()
         ChooseClass("班02")
         Place("星期一/上午2", "语文")
-        Change(Of 排课系统.Frm_bjkcbg)(Forms.MDIParent1.班级课程异动ToolStripMenuItem,
+        Use(Of 排课系统.Frm_bjkcbg)(Forms.MDIParent1.班级课程异动ToolStripMenuItem,
             Sub(f)
                 f.ComboBox1.SelectedIndex = f.ComboBox1.Items.IndexOf("班01")
                 f.DGV.Rows(1).Cells(1).Value = "教师2"

@@ -8,21 +8,13 @@ Public Class EntryTests
         path = Make("entry", classes:=0, confirm:=False)
     End Sub
 
-    Private Sub Enter(Of T As Form)(ByVal menu As ToolStripMenuItem, ByVal act As Action(Of T))
-        UI.When(Of T)(Sub(f)
-                          act(f)
-                          f.Close()
-                      End Sub)
-        menu.PerformClick()
-    End Sub
-
     Private Function Column(ByVal sql As String) As Object()
         Return Rows(path, sql).Rows.Cast(Of DataRow).Select(Function(r) r(0)).ToArray()
     End Function
 
     <Test>
     Public Sub Classes_are_stored_without_nameless_rows_and_a_name_given_twice_is_refused()
-        Enter(Of 排课系统.Frm_bj)(Forms.MDIParent1.班级课程设置ToolStripMenuItem,
+        Use(Of 排课系统.Frm_bj)(Forms.MDIParent1.班级课程设置ToolStripMenuItem,
             Sub(f)
                 f.DGV.Rows.Add("高一(1)班", "张老师", "高一", "101")
                 f.DGV.Rows.Add("", "李老师", "高一", "102")
@@ -31,7 +23,7 @@ Public Class EntryTests
             End Sub)
         Assert.That(Said("保存完成"))
         Assert.That(Column("select 班级名称 || 班主任姓名 || 教室 from bjb"), [Is].EqualTo({"高一(1)班张老师101", "高一(2)班"}))
-        Enter(Of 排课系统.Frm_bj)(Forms.MDIParent1.班级课程设置ToolStripMenuItem,
+        Use(Of 排课系统.Frm_bj)(Forms.MDIParent1.班级课程设置ToolStripMenuItem,
             Sub(f)
                 Assert.That(f.DGV.Rows(1).Cells(0).Value, [Is].EqualTo("高一(2)班"))
                 f.DGV.Rows.Add("高一(1)班", "", "", "")
@@ -43,7 +35,7 @@ Public Class EntryTests
 
     <Test>
     Public Sub Teachers_get_their_pinyin_initials_where_none_is_given()
-        Enter(Of 排课系统.Frm_js)(Forms.MDIParent1.排课教师录入ToolStripMenuItem,
+        Use(Of 排课系统.Frm_js)(Forms.MDIParent1.排课教师录入ToolStripMenuItem,
             Sub(f)
                 f.DGV.Rows.Clear()
                 f.DGV.Rows.Add("张三丰", "")
@@ -59,7 +51,7 @@ Public Class EntryTests
         For Each bj As String In {"一班", "二班", "三班", "四班"}
             db.MdbMyUpdata("insert into bjb(班级名称) values('" & bj & "')")
         Next
-        Enter(Of 排课系统.Frm_bjkc)(Forms.MDIParent1.班级课程录入ToolStripMenuItem,
+        Use(Of 排课系统.Frm_bjkc)(Forms.MDIParent1.班级课程录入ToolStripMenuItem,
             Sub(f)
                 f.ComboBox1.SelectedIndex = f.ComboBox1.Items.IndexOf("二班")
                 f.DGV.Rows.Add("语文", "王老师", "5", "")
@@ -81,7 +73,7 @@ Public Class EntryTests
     Public Sub Plan_hours_that_are_not_a_whole_number_are_refused()
         Dim db As New Class1 With {.path_kb = path}
         db.MdbMyUpdata("insert into bjb(班级名称) values('一班')")
-        Enter(Of 排课系统.Frm_bjkc)(Forms.MDIParent1.班级课程录入ToolStripMenuItem,
+        Use(Of 排课系统.Frm_bjkc)(Forms.MDIParent1.班级课程录入ToolStripMenuItem,
             Sub(f)
                 f.DGV.Rows.Add("语文", "王老师", "4.5", "")
                 f.Button1.PerformClick()

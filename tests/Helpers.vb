@@ -85,6 +85,15 @@ Friend Module Timetable
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Opens a window from its menu, works it, and closes it.</summary>
+    Public Sub Use(Of T As Form)(ByVal menu As ToolStripMenuItem, ByVal act As Action(Of T))
+        UI.When(Of T)(Sub(f)
+                          act(f)
+                          f.Close()
+                      End Sub)
+        menu.PerformClick()
+    End Sub
+
     ''' <summary>关闭 from the menu, and every other window of the program but the main one.</summary>
     Public Sub CloseAll()
         If Forms.MDIParent1.关闭ToolStripMenuItem.Enabled Then Forms.MDIParent1.关闭ToolStripMenuItem.PerformClick()

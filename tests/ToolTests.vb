@@ -23,11 +23,7 @@ Public Class ToolTests
     End Sub
 
     Private Sub AutoSchedule()
-        UI.When(Of 排课系统.frm_zdpk)(Sub(f)
-                                        f.Button1.PerformClick()
-                                        f.Close()
-                                    End Sub)
-        Forms.MDIParent1.自动排课ToolStripMenuItem.PerformClick()
+        Use(Of 排课系统.frm_zdpk)(Forms.MDIParent1.自动排课ToolStripMenuItem, Sub(f) f.Button1.PerformClick())
     End Sub
 
     <Test>
