@@ -300,10 +300,10 @@ Public Class Frm_main
         Next
         Label7.Text = "已排：" & clr_fs
 
+        Dim sql As String
         If Not clr_kbi.Text = "" Then
             Dim cls As New Class1
             Dim cls_re As Recordset
-            Dim sql As String
             cls.path_kb = path_open
             cls_re = cls.db_recordset("select * from kcjhb where 班级='" & sql_str(ComboBox1.Text) & "' and 开设课程='" & sql_str(clr_kbi.Text) & "'")
             sql = cls_re.Fields("任课教师").Value.ToString
@@ -330,8 +330,8 @@ Public Class Frm_main
             myrs.CursorLocation = CursorLocationEnum.adUseClient
             myrs.Open("select * from kczbxm where 姓名='" & sql_str(str_s_js_name) & "'", mycon, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockBatchOptimistic)
             ' The source teacher must be free at the target slot, or the moved lesson would clash
-            ' with their own timetable.
-            If myrs.Fields(clr_kbi.Name).Value <> "" Then
+            ' with their own timetable. A 公共 lesson has no teacher row.
+            If str_s_js_name <> "公共" AndAlso myrs.Fields(clr_kbi.Name).Value <> "" Then
                 MsgBox("该教师此课时已排有课程，不能对调！", MsgBoxStyle.OkOnly)
                 Me.Cursor = Cursors.Default
                 yn_move = False
@@ -340,8 +340,8 @@ Public Class Frm_main
 
             ' Only an occupied target has a teacher to move back. For an empty target, ComboBox2
             ' was not changed and still names an unrelated teacher, so it must not be checked or
-            ' written.
-            If clr_kbi.Text <> "" Then
+            ' written. Nor is a 公共 target's, which has no teacher row.
+            If clr_kbi.Text <> "" And sql <> "公共" Then
                 myrs = New Recordset
                 myrs.CursorLocation = CursorLocationEnum.adUseClient
                 myrs.Open("select * from kczbxm where 姓名='" & sql_str(ComboBox2.Text) & "'", mycon, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockBatchOptimistic)
@@ -368,10 +368,12 @@ Public Class Frm_main
             myrs.Open("select * from kczbxm where 姓名='" & sql_str(str_s_js_name) & "'", mycon, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockBatchOptimistic)
             ' The teacher row stores class name plus course, matching what dgv_kc_Click writes.
             ' The order is: write the target slot first, then clear the source slot.
-            myrs.Update(clr_kbi.Name, ComboBox1.Text & str_s_clr_text)
-            myrs.Update(str_s_clr_name, "")
-            myrs.UpdateBatch(AffectEnum.adAffectAll)
-            If Not clr_kbi.Text = "" Then
+            If str_s_js_name <> "公共" Then
+                myrs.Update(clr_kbi.Name, ComboBox1.Text & str_s_clr_text)
+                myrs.Update(str_s_clr_name, "")
+                myrs.UpdateBatch(AffectEnum.adAffectAll)
+            End If
+            If Not clr_kbi.Text = "" And sql <> "公共" Then
                 myrs = New Recordset
                 myrs.CursorLocation = CursorLocationEnum.adUseClient
                 myrs.Open("select * from kczbxm where 姓名='" & sql_str(ComboBox2.Text) & "'", mycon, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockBatchOptimistic)
@@ -476,10 +478,10 @@ Public Class Frm_main
             ' (Button3_Click).
             str_crl_name = clr_kbi.Name
             str_clr_text = clr_kbi.Text
+            Dim sql As String = ComboBox2.Text
             If clr_kbi.Text <> "" Then
                 Dim cls As New Class1
                 Dim cls_re As Recordset
-                Dim sql As String
                 cls.path_kb = path_open
                 cls_re = cls.db_recordset("select * from kcjhb where 班级='" & sql_str(ComboBox1.Text) & "' and 开设课程='" & sql_str(clr_kbi.Text) & "'")
                 sql = cls_re.Fields("任课教师").Value.ToString
@@ -531,8 +533,8 @@ Public Class Frm_main
             GroupBox1.Text = "选择课程（" & str_crl_name & "）"
 
             ' Snapshot of the swap source. It is taken on every right-click, so the swap source is
-            ' always the last right-clicked slot.
-            str_s_js_name = ComboBox2.Text
+            ' always the last right-clicked slot. Its teacher is the plan's, as ComboBox2 lists no 公共.
+            str_s_js_name = sql
             str_s_clr_name = clr_kbi.Name
             str_s_clr_text = clr_kbi.Text
             str_s_jb_name = ComboBox1.Text
@@ -674,12 +676,15 @@ Public Class Frm_main
 
         Dim cls_re1 As Recordset
 
-        cls_re1 = cls_jg.db_recordset("select * from kczbxm where 姓名='" & sql_str(js_name) & "'")
+        ' A 公共 lesson has no teacher row to clear.
+        If js_name <> "公共" Then
+            cls_re1 = cls_jg.db_recordset("select * from kczbxm where 姓名='" & sql_str(js_name) & "'")
 
-        cls_re1.Update(str_crl_name, "")
-        cls_re1.UpdateBatch(AffectEnum.adAffectAll)
-        cls_re1.Close()
-        cls_jg.db_conn.Close()
+            cls_re1.Update(str_crl_name, "")
+            cls_re1.UpdateBatch(AffectEnum.adAffectAll)
+            cls_re1.Close()
+            cls_jg.db_conn.Close()
+        End If
 
 
         Dim cls_add As Class1

@@ -6,14 +6,21 @@ Public Class Frm_sq
 
     ''' <summary>
     ''' Copies the chosen licence file beside the program as permission.bin, then says whether it
-    ''' fits the open timetable's school.
+    ''' fits the open timetable's school. A file that yn_hf cannot compare is no licence and is not kept.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         OpenFileDialog1.Title = "导入授权文件"
         OpenFileDialog1.FileName = ""
         If OpenFileDialog1.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
         My.Computer.FileSystem.CopyFile(OpenFileDialog1.FileName, Application.StartupPath & "\permission.bin", True)
-        hfyz = yn_hf(str_xxmc)
+        Try
+            hfyz = yn_hf(str_xxmc)
+        Catch ex As Exception
+            My.Computer.FileSystem.DeleteFile(Application.StartupPath & "\permission.bin")
+            hfyz = False
+            Label2.Text = "所选文件不是授权文件，未导入。"
+            Exit Sub
+        End Try
         If hfyz Then
             Label2.Text = "授权文件已导入，与学校名称（" & str_xxmc & "）相符，可以使用所有功能。"
         Else

@@ -266,6 +266,7 @@ Partial Public Class MDIParent1
         班级异动ToolStripMenuItem.Enabled = False
         教师姓名修改ToolStripMenuItem.Enabled = False
         班级课程异动ToolStripMenuItem.Enabled = False
+        ToolStripMenuItem9.Enabled = False
         关闭ToolStripMenuItem.Enabled = False
         ToolStripMenuItem2.Enabled = True
         打开ToolStripMenuItem.Enabled = True

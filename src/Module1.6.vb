@@ -80,11 +80,14 @@ Partial Module Module1
         rs.Update("场地限制", row.Cells(3).Value & "")
     End Sub
 
-    ''' <summary>Fills a grid whose columns are named as the table's from the rows of a query.</summary>
+    ''' <summary>
+    ''' Fills a grid whose columns are named as the table's from the rows of a query. The cells hold
+    ''' text: the grid parses an edit to the type of the cell's value, and drops text that is not a number.
+    ''' </summary>
     Public Sub TbToRows(ByVal dgv As DataGridView, ByVal tb As DataTable)
         dgv.Rows.Clear()
         For Each r As DataRow In tb.Rows
-            dgv.Rows.Add(r.ItemArray)
+            dgv.Rows.Add(r.ItemArray.Select(Function(v) v & "").ToArray())
         Next
     End Sub
 

@@ -59,6 +59,27 @@ Public Class AboutTests
     End Sub
 
     <Test>
+    Public Sub A_picture_larger_than_the_seal_is_not_kept_and_timetables_still_open()
+        Dim path As String = Make("sq-large", confirm:=False)
+        Dim picture As String = IO.Path.Combine(Dir, "large.png")
+        Using b As New Bitmap(400, 300)
+            Graphics.FromImage(b).Clear(Color.White) ' as the seal's ground, so yn_hf compares past the seal's edge
+            b.Save(picture, Imaging.ImageFormat.Png)
+        End Using
+        Dim text As String = Shown(Forms.MDIParent1.导入授权文件ToolStripMenuItem, Function(f As 排课系统.Frm_sq) f.Label2.Text,
+                                   Sub(f)
+                                       UI.FileAnswer(f.OpenFileDialog1, picture)
+                                       f.Button1.PerformClick()
+                                   End Sub)
+        Assert.That(text, [Does].Contain("不是授权文件"))
+        Assert.That(IO.File.Exists(IO.Path.Combine(Application.StartupPath, "permission.bin")), [Is].False)
+        CloseAll()
+        Open(path)
+        Assert.That(Said("学校名称与授权不符或未获取授权"))
+        Assert.That(排课系统.Module1.hfyz, [Is].False)
+    End Sub
+
+    <Test>
     Public Sub About_box_shows_the_title_version_and_copyright()
         Dim text As String = Shown(Forms.MDIParent1.本软件ToolStripMenuItem, Function(f As 排课系统.AboutBox) f.Label1.Text & "|" & f.Label2.Text & "|" & f.Label3.Text)
         Assert.That(text, [Is].EqualTo(Forms.MDIParent1.Text & "|版本 1.0.0.0|Copyright ©  2026"))

@@ -73,7 +73,7 @@ Public Class ChangeTests
         Use(Of 排课系统.Frm_bjkcbg)(Forms.MDIParent1.班级课程异动ToolStripMenuItem,
             Sub(f)
                 f.ComboBox1.SelectedIndex = f.ComboBox1.Items.IndexOf("班01")
-                Assert.That(f.DGV.Rows(0).Cells(4).Value, [Is].EqualTo(1))
+                Assert.That(f.DGV.Rows(0).Cells(4).Value, [Is].EqualTo("1"))
                 f.DGV.Rows(0).Cells(1).Value = "教师2"
                 f.DGV.Rows(0).Cells(2).Value = "6"
                 f.DGV.Rows.RemoveAt(2)
@@ -106,5 +106,22 @@ Public Class ChangeTests
         Assert.That(Said("教师2在星期一/上午2已排有课程（班02语文），不能接任数学"))
         Assert.That(Cell(path, "select 任课教师 from kcjhb where 班级='班01' and 开设课程='数学'"), [Is].EqualTo("王老师"))
         Assert.That(Cell(path, "select [星期一/上午2] from kczbxm where 姓名='王老师'"), [Is].EqualTo("班01数学"))
+    End Sub
+
+    <Test>
+    Public Sub Hours_typed_that_are_not_a_number_are_refused_and_the_plan_can_still_be_saved()
+        Use(Of 排课系统.Frm_bjkcbg)(Forms.MDIParent1.班级课程异动ToolStripMenuItem,
+            Sub(f)
+                f.ComboBox1.SelectedIndex = f.ComboBox1.Items.IndexOf("班01")
+                For Each typed As String In {"x3", "6"}
+                    f.DGV.CurrentCell = f.DGV.Rows(0).Cells(2)
+                    f.DGV.BeginEdit(True)
+                    f.DGV.EditingControl.Text = typed
+                    f.Button1.PerformClick()
+                    If typed = "x3" Then Assert.That(Cell(path, "select 周课时 from kcjhb where 班级='班01' and 开设课程='语文'"), [Is].EqualTo(5))
+                Next
+            End Sub)
+        Assert.That(Messages.Skip(Messages.IndexOf("第1行的周课时必须是整数！")), [Is].EqualTo({"第1行的周课时必须是整数！", "保存完成！"}))
+        Assert.That(Cell(path, "select 周课时 from kcjhb where 班级='班01' and 开设课程='语文'"), [Is].EqualTo(6))
     End Sub
 End Class

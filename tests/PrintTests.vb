@@ -5,14 +5,14 @@ Public Class PrintTests
     Public Sub Reset()
         Dim path As String = Make("print")
         Dim db As New Class1 With {.path_kb = path}
-        db.MdbMyUpdata("insert into kcjhb(序号,班级,开设课程,任课教师,周课时,已排课时) values(4,'班01','PE','教师1',2,0)")
+        db.MdbMyUpdata("insert into kcjhb(序号,班级,开设课程,任课教师,周课时,已排课时) values(4,'班01','体育','教师1',2,0)")
         ChooseClass("班01")
-        Place("星期一/上午1", "PE")
+        Place("星期一/上午1", "体育")
     End Sub
 
     ''' <summary>
-    ''' Prints from Frm_print and returns the text of the PDF the printer made (its Chinese glyphs
-    ''' do not come back as text, so the lessons checked are in Latin letters).
+    ''' Prints from Frm_print and returns the line of 星期一 in the text of the PDF the printer made
+    ''' (its Chinese glyphs come back as text; not every digit or Latin letter does).
     ''' </summary>
     Private Function Print(ByVal button As Button) As String
         Dim folders = {IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF"), "/var/spool/cups-pdf/ANONYMOUS"}
@@ -33,22 +33,22 @@ Public Class PrintTests
                                    Return made IsNot Nothing AndAlso New IO.FileInfo(made).Length > 0
                                End Function, 60), "a PDF")
         Threading.Thread.Sleep(1000)
-        Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & made & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & made & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = System.Text.Encoding.UTF8})
         Dim text As String = p.StandardOutput.ReadToEnd()
         p.WaitForExit()
-        Return text
+        Return text.Split(ControlChars.Lf).First(Function(l) l.StartsWith("星期一"))
     End Function
 
     <Test>
     Public Sub Class_week_prints_with_its_lessons()
         Dim text As String = Print(Forms.Frm_main.Button4)
-        Assert.That(text, [Does].Contain("01").And.Contain("PE").And.Not.Contain("01PE"))
+        Assert.That(text, [Does].Contain("体育").And.Not.Contain("班"))
     End Sub
 
     <Test>
     Public Sub Teacher_week_prints_with_its_lessons()
         Forms.Frm_main.ComboBox2.SelectedIndex = Forms.Frm_main.ComboBox2.Items.IndexOf("教师1")
         Dim text As String = Print(Forms.Frm_main.Button5)
-        Assert.That(text, [Does].Contain("01PE"))
+        Assert.That(text, [Does].Match("班.*体育"))
     End Sub
 End Class

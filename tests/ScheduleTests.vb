@@ -27,6 +27,16 @@ Public Class ScheduleTests
     End Sub
 
     <Test>
+    Public Sub The_teacher_name_box_leaves_the_teacher_week_uncovered()
+        Make("layout", confirm:=False)
+        Dim cells = Forms.Frm_main.Controls.Cast(Of Control).Where(Function(c) c.Name.EndsWith("/教师")).ToList()
+        Assert.That(cells, [Is].Not.Empty)
+        For Each box As Control In {Forms.Frm_main.ComboBox2, Forms.Frm_main.Button8}
+            Assert.That(cells.Where(Function(c) c.Bounds.IntersectsWith(box.Bounds)).Select(Function(c) c.Name), [Is].Empty)
+        Next
+    End Sub
+
+    <Test>
     Public Sub Placing_a_lesson_fills_the_class_and_teacher_weeks_and_counts_it()
         Dim path As String = Make("place")
         ChooseClass("班01")
@@ -75,13 +85,49 @@ Public Class ScheduleTests
         ChooseClass("班01")
         Place(P1, "语文")
         Place(P2, "数学")
-        RightClick(P1)
-        Forms.Frm_main.Button7.PerformClick()
-        CType(Forms.Frm_main.Controls(P2), Button).PerformClick()
+        Swap(P1, P2)
         Assert.That({Slot(P1), Slot(P2)}, [Is].EqualTo({"数学", "语文"}))
         Assert.That(Db(path, "select [星期一/上午1] || [星期一/上午2] from kczb where 班级名称='班01'"), [Is].EqualTo("数学语文"))
         Assert.That(Db(path, "select [星期一/上午2] from kczbxm where 姓名='教师1'"), [Is].EqualTo("班01语文"))
         Assert.That(Db(path, "select [星期一/上午1] || '|' || [星期一/上午2] from kczbxm where 姓名='王老师'"), [Is].EqualTo("班01数学|"))
+    End Sub
+
+    ''' <summary>对调 from a right-clicked period to a clicked one.</summary>
+    Private Sub Swap(ByVal source As String, ByVal target As String)
+        RightClick(source)
+        Forms.Frm_main.Button7.PerformClick()
+        CType(Forms.Frm_main.Controls(target), Button).PerformClick()
+    End Sub
+
+    <Test>
+    Public Sub Cancelling_a_shared_lesson_frees_the_class_week_and_uncounts_it()
+        Dim path As String = Make("cancel-common")
+        ChooseClass("班01")
+        Place(P1, "班会")
+        RightClick(P1)
+        Forms.Frm_main.Button3.PerformClick()
+        Assert.That(Db(path, "select [星期一/上午1] from kczb where 班级名称='班01'"), [Is].EqualTo(""))
+        Assert.That(Db(path, "select 已排课时 from kcjhb where 班级='班01' and 开设课程='班会'"), [Is].EqualTo(0))
+    End Sub
+
+    <Test>
+    Public Sub Swapping_a_shared_lesson_changes_only_the_other_lessons_teacher()
+        Const P3 As String = "星期一/上午3", P4 As String = "星期一/上午4"
+        Dim path As String = Make("swap-common")
+        Dim week = Function(js As String) Db(path, "select [星期一/上午1] || '|' || [星期一/上午2] || '|' || [星期一/上午3] || '|' || [星期一/上午4] from kczbxm where 姓名='" & js & "'")
+        ChooseClass("班01")
+        Place(P1, "语文")
+        Place(P3, "数学")
+        Place(P2, "班会")
+        Assert.That(Forms.Frm_main.ComboBox2.Text, [Is].EqualTo("王老师"))
+        Swap(P2, P4)
+        Assert.That(week("王老师"), [Is].EqualTo("||班01数学|"))
+        Swap(P4, P1)
+        Assert.That(Db(path, "select [星期一/上午1] || [星期一/上午2] || [星期一/上午4] from kczb where 班级名称='班01'"), [Is].EqualTo("班会语文"))
+        Assert.That(week("教师1"), [Is].EqualTo("|||班01语文"))
+        Swap(P4, P1)
+        Assert.That(week("教师1"), [Is].EqualTo("班01语文|||"))
+        Assert.That(week("王老师"), [Is].EqualTo("||班01数学|"))
     End Sub
 
     <Test>

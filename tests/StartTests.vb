@@ -69,14 +69,15 @@ Public Class StartTests
 
     <Test>
     Public Sub Toolbar_opens_and_closes_a_timetable()
-        Dim path As String = Make("toolbar", confirm:=False)
+        Dim path As String = Make("toolbar")
         CloseAll()
         UI.FileAnswer(Forms.MDIParent1.OFD1, path)
         Forms.MDIParent1.ToolStripButton1.PerformClick()
         Assert.That(UI.WaitFor(Function() Forms.Frm_main.Visible), "timetable screen")
-        Assert.That(Forms.MDIParent1.ToolStripButton6.Enabled And Not Forms.MDIParent1.ToolStripButton1.Enabled)
+        Assert.That(Forms.MDIParent1.ToolStripButton6.Enabled And Not Forms.MDIParent1.ToolStripButton1.Enabled And Forms.MDIParent1.ToolStripMenuItem9.Enabled And Forms.MDIParent1.ToolStripMenuItem8.Enabled)
         Forms.MDIParent1.ToolStripButton6.PerformClick()
         Assert.That(Application.OpenForms.OfType(Of 排课系统.Frm_main).Any(), [Is].False)
         Assert.That(Forms.MDIParent1.ToolStripButton1.Enabled And Forms.MDIParent1.ToolStripButton3.Enabled)
+        Assert.That(Forms.MDIParent1.ToolStripMenuItem9.Enabled Or Forms.MDIParent1.ToolStripMenuItem8.Enabled, [Is].False, "课表结构异动 and 排课未完成名单")
     End Sub
 End Class
