@@ -39,7 +39,6 @@ Partial Class Frm_bj
         Me.DGV.Name = "DGV"
         Me.DGV.Size = New System.Drawing.Size(760, 480)
         Me.DGV.TabIndex = 0
-        Me.DGV.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.DGV.AllowUserToAddRows = True
         Me.DGV.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DGV.RowTemplate.Height = 23
@@ -71,7 +70,6 @@ Partial Class Frm_bj
         Me.Button1.Size = New System.Drawing.Size(99, 33)
         Me.Button1.TabIndex = 1
         Me.Button1.Text = "保存"
-        Me.Button1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.Button1.UseVisualStyleBackColor = True
         '
         'Button2
@@ -81,7 +79,6 @@ Partial Class Frm_bj
         Me.Button2.Size = New System.Drawing.Size(99, 33)
         Me.Button2.TabIndex = 2
         Me.Button2.Text = "删除行"
-        Me.Button2.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.Button2.UseVisualStyleBackColor = True
         '
         'Frm_bj

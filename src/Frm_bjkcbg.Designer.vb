@@ -59,7 +59,6 @@ Partial Class Frm_bjkcbg
         Me.DGV.Name = "DGV"
         Me.DGV.Size = New System.Drawing.Size(760, 450)
         Me.DGV.TabIndex = 2
-        Me.DGV.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.DGV.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DGV.RowTemplate.Height = 23
         '
@@ -96,7 +95,6 @@ Partial Class Frm_bjkcbg
         Me.Button1.Size = New System.Drawing.Size(99, 33)
         Me.Button1.TabIndex = 3
         Me.Button1.Text = "保存"
-        Me.Button1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.Button1.UseVisualStyleBackColor = True
         '
         'Button2
@@ -106,7 +104,6 @@ Partial Class Frm_bjkcbg
         Me.Button2.Size = New System.Drawing.Size(99, 33)
         Me.Button2.TabIndex = 4
         Me.Button2.Text = "删除行"
-        Me.Button2.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.Button2.UseVisualStyleBackColor = True
         '
         'Frm_bjkcbg
