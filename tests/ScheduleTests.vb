@@ -67,16 +67,19 @@ Public Class ScheduleTests
     End Sub
 
     <Test>
-    Public Sub Cancelling_a_lesson_frees_both_weeks_and_uncounts_it()
+    Public Sub Cancelling_a_lesson_frees_both_weeks_and_uncounts_it_and_a_shared_one_only_the_class_week()
         Dim path As String = Make("cancel")
         ChooseClass("班01")
         Place(P1, "语文")
-        RightClick(P1)
-        Forms.Frm_main.Button3.PerformClick()
+        Place(P2, "班会")
+        For Each period As String In {P1, P2}
+            RightClick(period)
+            Forms.Frm_main.Button3.PerformClick()
+        Next
         Assert.That(Slot(P1), [Is].Empty)
-        Assert.That(Db(path, "select [星期一/上午1] from kczb where 班级名称='班01'"), [Is].EqualTo(""))
+        Assert.That(Db(path, "select [星期一/上午1] || [星期一/上午2] from kczb where 班级名称='班01'"), [Is].EqualTo(""))
         Assert.That(Db(path, "select [星期一/上午1] from kczbxm where 姓名='教师1'"), [Is].EqualTo(""))
-        Assert.That(Db(path, "select 已排课时 from kcjhb where 班级='班01' and 开设课程='语文'"), [Is].EqualTo(0))
+        Assert.That(Db(path, "select sum(已排课时) from kcjhb where 班级='班01' and 开设课程 in ('语文','班会')"), [Is].EqualTo(0))
     End Sub
 
     <Test>
@@ -97,17 +100,6 @@ Public Class ScheduleTests
         RightClick(source)
         Forms.Frm_main.Button7.PerformClick()
         CType(Forms.Frm_main.Controls(target), Button).PerformClick()
-    End Sub
-
-    <Test>
-    Public Sub Cancelling_a_shared_lesson_frees_the_class_week_and_uncounts_it()
-        Dim path As String = Make("cancel-common")
-        ChooseClass("班01")
-        Place(P1, "班会")
-        RightClick(P1)
-        Forms.Frm_main.Button3.PerformClick()
-        Assert.That(Db(path, "select [星期一/上午1] from kczb where 班级名称='班01'"), [Is].EqualTo(""))
-        Assert.That(Db(path, "select 已排课时 from kcjhb where 班级='班01' and 开设课程='班会'"), [Is].EqualTo(0))
     End Sub
 
     <Test>
