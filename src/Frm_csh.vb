@@ -11,6 +11,8 @@ Public Class Frm_csh
             TextBox3.Text = "秋季学期"
         End If
         '默认课表结构读取
+        ' Before the first structure is saved there is no file, and the defaults stand.
+        If Not IO.File.Exists(Application.StartupPath & "\structure.srt") Then Exit Sub
         Dim [structure] As String = IO.File.ReadAllText(Application.StartupPath & "\structure.srt").Trim
         If [structure] = "" Then
             Exit Sub
@@ -157,6 +159,7 @@ Public Class Frm_csh
             Next
         Next
         '预加载已选课表结构
+        If Not IO.File.Exists(Application.StartupPath & "\structure.srt") Then Exit Sub
         Dim [structure] As String = IO.File.ReadAllText(Application.StartupPath & "\structure.srt").Trim
         If [structure] = "" Then
             Exit Sub
@@ -228,6 +231,7 @@ Public Class Frm_csh
             End If
             Dim cat As New ADOX.Catalog()
             cat.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & s1)
+            cat.ActiveConnection.Close()
             cls_kbjg.path_kb = s1
             Dim sql_create As String
             '创建课表节点表

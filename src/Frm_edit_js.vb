@@ -25,10 +25,13 @@ Public Class Frm_edit_js
         ' works.
         Rs.CursorLocation = ADODB.CursorLocationEnum.adUseClient
        
-        ' Only 任课教师 in kcjhb is checked for the new name; doubling single quotes keeps it inside
-        ' the SQL literal.
+        ' The new name is looked for in 任课教师 of kcjhb and in jsxmb, which also lists teachers
+        ' without a course; doubling single quotes keeps it inside the SQL literal.
         Rs.Open("select * from kcjhb where 任课教师='" & Replace(Trim(Me.TextBox1.Text), "'", "''") & "'", Con, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockBatchOptimistic)
-        If Rs.RecordCount > 0 Then
+        Dim found As Boolean = Rs.RecordCount > 0 Or rs_table("select 教师姓名 from jsxmb where 教师姓名=?", Trim(Me.TextBox1.Text)).Rows.Count > 0
+        Rs.Close()
+        Con.Close()
+        If found Then
             MsgBox("该教师姓名已存在！", MsgBoxStyle.Question + MsgBoxStyle.OkCancel + MsgBoxStyle.Critical, "错误")
             Exit Sub
         End If
@@ -41,9 +44,9 @@ Public Class Frm_edit_js
         If Trim(Me.TextBox1.Text) <> Me.Label1.Text And Trim(Me.TextBox1.Text) <> "" Then
 
 
-            aClass.MdbMyUpdata("update kczbxm set 姓名='" & Replace(Me.TextBox1.Text, "'", "''") & "' where 姓名='" & Replace(Me.Label1.Text, "'", "''") & "'")
-            aClass.MdbMyUpdata("update jsxmb set 教师姓名='" & Replace(Me.TextBox1.Text, "'", "''") & "' where 教师姓名='" & Replace(Me.Label1.Text, "'", "''") & "'")
-            aClass.MdbMyUpdata("update kcjhb set 任课教师='" & Replace(Me.TextBox1.Text, "'", "''") & "' where 任课教师='" & Replace(Me.Label1.Text, "'", "''") & "'")
+            aClass.MdbMyUpdata("update kczbxm set 姓名='" & Replace(Trim(Me.TextBox1.Text), "'", "''") & "' where 姓名='" & Replace(Me.Label1.Text, "'", "''") & "'")
+            aClass.MdbMyUpdata("update jsxmb set 教师姓名='" & Replace(Trim(Me.TextBox1.Text), "'", "''") & "' where 教师姓名='" & Replace(Me.Label1.Text, "'", "''") & "'")
+            aClass.MdbMyUpdata("update kcjhb set 任课教师='" & Replace(Trim(Me.TextBox1.Text), "'", "''") & "' where 任课教师='" & Replace(Me.Label1.Text, "'", "''") & "'")
             ' Reloaded after kczbxm is renamed so the drop-down shows the new name.
             CB_add(Frm_main.ComboBox2, aClass.MdbMytab("select 姓名 from kczbxm"), True)
         End If

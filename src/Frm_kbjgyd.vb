@@ -273,6 +273,7 @@ Public Class Frm_kbjgyd
             Next
             _recordset.UpdateBatch(ADODB.AffectEnum.adAffectAll)
         Next
+        a.db_conn.Close()
 
         ' Both timetables must be read into memory before they are dropped. Their old rows are the
         ' only source for restoring names and entries.
@@ -332,6 +333,8 @@ Public Class Frm_kbjgyd
             Next
             _recordset1.MoveNext()
         End While
+        _recordset1.Close()
+        a.db_conn.Close()
         greate_jskb()
         Frm_main.Close()
         Frm_main.Dispose()
@@ -402,6 +405,7 @@ Public Class Frm_kbjgyd
                     ' The teacher comes from the course-plan row for this course and class.
                     objRST.Open("select 任课教师 from kcjhb where 开设课程='" & _recordset_bj.Fields(i).Value.ToString.Replace("'", "''") & "' and 班级='" & _recordset_bj.Fields("班级名称").Value.ToString.Replace("'", "''") & "'", objCon, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockBatchOptimistic)
                     teachername = objRST.Fields("任课教师").Value
+                    objRST.Close()
                     If teachername = "公共" Then
                     Else
                         ' Each lookup scans the teacher rows from the first, so the order of
@@ -426,6 +430,8 @@ Public Class Frm_kbjgyd
         End While
 
         _recordsetk_jsxm.Close()
+        objCon.Close()
+        a.db_conn.Close()
 
         System.Threading.Thread.Sleep(5000)
 

@@ -307,6 +307,7 @@ Public Class Frm_main
             cls.path_kb = path_open
             cls_re = cls.db_recordset("select * from kcjhb where 班级='" & sql_str(ComboBox1.Text) & "' and 开设课程='" & sql_str(clr_kbi.Text) & "'")
             sql = cls_re.Fields("任课教师").Value.ToString
+            cls.db_conn.Close()
             ComboBox2.Text = sql
         End If
 
@@ -335,6 +336,7 @@ Public Class Frm_main
                 MsgBox("该教师此课时已排有课程，不能对调！", MsgBoxStyle.OkOnly)
                 Me.Cursor = Cursors.Default
                 yn_move = False
+                mycon.Close()
                 Exit Sub
             End If
 
@@ -349,6 +351,7 @@ Public Class Frm_main
                     Me.Cursor = Cursors.Default
                     yn_move = False
                     MsgBox("源位置已排有目标位置教师的课程，不能对调！", MsgBoxStyle.OkOnly)
+                    mycon.Close()
                     Exit Sub
                 End If
             End If
@@ -384,6 +387,7 @@ Public Class Frm_main
                 myrs.UpdateBatch(AffectEnum.adAffectAll)
             End If
             myrs.Close()
+            mycon.Close()
             Me.Cursor = Cursors.WaitCursor
             ' Blocks the UI thread for 2 seconds under a wait cursor, and nothing repaints
             ' meanwhile. The grids below are refreshed only after this pause.
@@ -485,6 +489,7 @@ Public Class Frm_main
                 cls.path_kb = path_open
                 cls_re = cls.db_recordset("select * from kcjhb where 班级='" & sql_str(ComboBox1.Text) & "' and 开设课程='" & sql_str(clr_kbi.Text) & "'")
                 sql = cls_re.Fields("任课教师").Value.ToString
+                cls.db_conn.Close()
                 ComboBox2.Text = sql
                 ' Swapping is offered only from an occupied slot.
                 Button7.Enabled = True
@@ -574,18 +579,19 @@ Public Class Frm_main
                 ' Lessons taught by "公共" skip the teacher row, so they are never clash-checked and
                 ' no teacher timetable records them.
                 If Trim(dgv_kc.CurrentRow.Cells(1).Value) = "公共" Then
-
+                    cls_jg.db_conn.Close()
                 Else
                     ' An empty or null cell means the teacher is free in this slot. The teacher
                     ' row is written first, so a clash exits before the class row or hour count
                     ' changes.
-                    If cls_re.Fields(str_crl_name).Value.ToString = "" Or cls_re.Fields(str_crl_name).Value = Nothing Then
+                    If cls_re.Fields(str_crl_name).Value.ToString = "" OrElse cls_re.Fields(str_crl_name).Value = Nothing Then
                         cls_re.Update(str_crl_name, ComboBox1.Text & dgv_kc.CurrentRow.Cells(0).Value)
                         cls_re.UpdateBatch(AffectEnum.adAffectAll)
                         cls_re.Close()
                         cls_jg.db_conn.Close()
                     Else
                         MsgBox("该教师此课时单元已排有课程（" & cls_re.Fields(str_crl_name).Value & ")，该课时单元不能排该课程！")
+                        cls_jg.db_conn.Close()
                         Exit Sub
                     End If
 
@@ -760,6 +766,7 @@ Public Class Frm_main
             End If
 
         Next
+        cls_add.db_conn.Close()
         Label10.Text = "当前教师：" & ComboBox2.Text
         Label11.Text = "已排：" & js_zxs
     End Sub
@@ -894,7 +901,7 @@ Public Class Frm_main
                 Next
             Next
             '*******************************************************************************
-            DySht.Cells(cls_re.Rows.Count + 4, 1) = "打印时间：" & Date.Now.ToString("yyyy-MM-dd hh:mm:ss")
+            DySht.Cells(cls_re.Rows.Count + 4, 1) = "打印时间：" & Date.Now.ToString("yyyy-MM-dd HH:mm:ss")
             DySht.Cells(cls_re.Rows.Count + 4, 1).Font.Size = 10
             '----------------*******************设置页面*******************------------------------
             With DySht.PageSetup
@@ -970,7 +977,7 @@ Public Class Frm_main
                     DySht.Cells(i2 + 4, i3 + 1).Font.Size = 10
                 Next
             Next
-            DySht.Cells(cls_re.Rows.Count + 4, 1) = "打印时间：" & Date.Now.ToString("yyyy-MM-dd hh:mm:ss")
+            DySht.Cells(cls_re.Rows.Count + 4, 1) = "打印时间：" & Date.Now.ToString("yyyy-MM-dd HH:mm:ss")
             DySht.Cells(cls_re.Rows.Count + 4, 1).Font.Size = 10
 
             '----------------*******************设置页面*******************------------------------

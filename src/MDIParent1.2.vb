@@ -47,20 +47,23 @@ Partial Public Class MDIParent1
             Frm_main.MdiParent = Me
             Frm_main.Show()
             关闭ToolStripMenuItem.Enabled = True
+            ToolStripButton6.Enabled = True
             ToolStripMenuItem6.Enabled = True
             发布ToolStripMenuItem.Enabled = True
             ToolStripMenuItem2.Enabled = False
+            ToolStripButton3.Enabled = False
             打开ToolStripMenuItem.Enabled = False
+            ToolStripButton1.Enabled = False
 
         End If
 
     End Sub
     Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
-        Frm_csh.ShowDialog()
         Frm_csh.Width = 1350
         Frm_csh.Height = 800
         Frm_csh.Left = 0
         Frm_csh.Top = 0
+        Frm_csh.ShowDialog()
     End Sub
 
     Private Sub 班级课程设置ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 班级课程设置ToolStripMenuItem.Click
@@ -349,8 +352,7 @@ Partial Public Class MDIParent1
             Frm_main.Left = 0
             Frm_main.Top = 0
             关闭ToolStripMenuItem.Enabled = True
-            ' Besides the menu items changed by the menu version, this path also switches the
-            ' toolbar open, new and close buttons.
+            ' The same menus and toolbar buttons as the menu version.
             ToolStripButton6.Enabled = True
             ToolStripMenuItem6.Enabled = True
             发布ToolStripMenuItem.Enabled = True
@@ -364,11 +366,11 @@ Partial Public Class MDIParent1
     End Sub
 
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
-        Frm_csh.ShowDialog()
         Frm_csh.Width = 1350
         Frm_csh.Height = 800
         Frm_csh.Left = 0
         Frm_csh.Top = 0
+        Frm_csh.ShowDialog()
     End Sub
 
     Private Sub 排课数据确认取消ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 排课数据确认取消ToolStripMenuItem.Click

@@ -121,6 +121,7 @@ Partial Public Class MDIParent1
                     ' Only the first kcjhb row for this class and course is used. The pair must
                     ' exist there, or reading the field fails on an empty recordset.
                     JS = rs_bj_kc_js.Fields("任课教师").Value
+                    rs_bj_kc_js.Close()
                     If JS = "公共" Then GoTo bb
                     rs_jshb.MoveFirst()
 
@@ -140,6 +141,7 @@ bb:
             rs_kczb.MoveNext()
         Loop
         rs_jshb.Close()
+        cnc.Close()
         Threading.Thread.Sleep(5000)
     End Sub
     ''' <summary>
@@ -272,6 +274,8 @@ bb:
         sheet.Range("B2:" & GetExcelC(dt.Columns.Count) & dt.Rows.Count + 3).Orientation = Microsoft.Office.Interop.Excel.XlOrientation.xlVertical
         sheet.Columns.ColumnWidth = 2.2
         sheet.Columns(1).ColumnWidth = 10
+        ' A merge keeps only its top-left value, so the header goes up from A3 to the empty A2 first.
+        sheet.Cells(2, 1) = sheet.Cells(3, 1).value
         sheet.Range("A2:A3").MergeCells = True
         sheet.PageSetup.PaperSize = Microsoft.Office.Interop.Excel.XlPaperSize.xlPaperA4
         sheet.PageSetup.Orientation = Microsoft.Office.Interop.Excel.XlPageOrientation.xlLandscape
@@ -402,6 +406,7 @@ bb:
         sheet.Range("B2:" & GetExcelC(dt.Columns.Count) & dt.Rows.Count + 3).Orientation = Microsoft.Office.Interop.Excel.XlOrientation.xlVertical
         sheet.Columns.ColumnWidth = 2.2
         sheet.Columns(1).ColumnWidth = 10
+        sheet.Cells(2, 1) = sheet.Cells(3, 1).value
         sheet.Range("A2:A3").MergeCells = True
         sheet.PageSetup.PaperSize = Microsoft.Office.Interop.Excel.XlPaperSize.xlPaperA4
         sheet.PageSetup.Orientation = Microsoft.Office.Interop.Excel.XlPageOrientation.xlLandscape

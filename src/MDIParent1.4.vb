@@ -84,12 +84,14 @@ Partial Public Class MDIParent1
                     If Reader.RecordCount > 0 Then
                         dtb.Rows(j).Item(c1) = Reader.Fields("任课教师").Value
                     End If
+                    Reader.Close()
                 Else
                     dtb.Rows(j).Item(c1) = rs.Fields(dtb.Columns(c1).ColumnName).Value
                 End If
             Next
             rs.MoveNext()
         Next
+        db.Close()
         Dim xlsk1 As Microsoft.Office.Interop.Excel.Application
         Dim xlsw1 As Workbooks
         Dim xlst1 As Workbook
@@ -157,6 +159,7 @@ Partial Public Class MDIParent1
             End If
         Next
         ' Joins the class-name header across the two header rows made by the insert.
+        xlsb1.Cells(2, 1) = xlsb1.Cells(3, 1).value
         xlsb1.Range("A2:A3").MergeCells = True
         '设置纸张为A4
         xlsb1.PageSetup.PaperSize = XlPaperSize.xlPaperA4
@@ -300,6 +303,7 @@ Partial Public Class MDIParent1
                 num = num + rs.Fields("周课时").Value
                 rs.MoveNext()
             Loop
+            rs.Close()
             xlsb1.Cells(rs1.AbsolutePosition + 2, 2) = num
             xlsb1.Cells(rs1.AbsolutePosition + 2, 3) = nr
             xlsb1.Cells(rs1.AbsolutePosition + 2, 3).WrapText = True
@@ -307,6 +311,8 @@ Partial Public Class MDIParent1
             rs1.MoveNext()
 
         Loop
+        db.Close()
+        c.db_conn.Close()
         ToolStripProgressBar1.Visible = False
         ToolStripLabel1.Visible = False
         Me.Cursor = Cursors.Default

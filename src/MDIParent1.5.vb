@@ -70,7 +70,7 @@ Partial Public Class MDIParent1
                 Next
                 rs1.MoveNext()
             Loop
-            exlsheet.Cells(((rs.AbsolutePosition - 1) * (fields + 4) + 3) + fields + 1, 1) = "打印时间:" & Date.Now.ToString("yyyy-MM-dd hh:mm:ss")
+            exlsheet.Cells(((rs.AbsolutePosition - 1) * (fields + 4) + 3) + fields + 1, 1) = "打印时间:" & Date.Now.ToString("yyyy-MM-dd HH:mm:ss")
             rs.MoveNext()
             ToolStripProgressBar1.Value = rs.AbsolutePosition
         Loop
@@ -170,7 +170,7 @@ Partial Public Class MDIParent1
                 Next
                 rs1.MoveNext()
             Loop
-            exlsheet.Cells(((rs.AbsolutePosition - 1) * (rs1.RecordCount + 4)) + 3 + rs1.RecordCount + 1, 1) = "打印时间:" & Date.Now.ToString("yyyy-MM-dd hh:mm:ss")
+            exlsheet.Cells(((rs.AbsolutePosition - 1) * (rs1.RecordCount + 4)) + 3 + rs1.RecordCount + 1, 1) = "打印时间:" & Date.Now.ToString("yyyy-MM-dd HH:mm:ss")
             rs.MoveNext()
             ToolStripProgressBar1.Value = rs.AbsolutePosition
         Loop

@@ -189,7 +189,7 @@ a1:
                 Next
                 rs.MoveNext()
             Loop
-            ws.Cells(k * (rs.RecordCount + 4) + 3 + rs.RecordCount + 1, 1) = "打印时间:" & Date.Now.ToString("yyyy-MM-dd hh:mm:ss")
+            ws.Cells(k * (rs.RecordCount + 4) + 3 + rs.RecordCount + 1, 1) = "打印时间:" & Date.Now.ToString("yyyy-MM-dd HH:mm:ss")
             ToolStripProgressBar1.Value = k + 1
         Next
         '表格外观
@@ -203,16 +203,16 @@ a1:
         ' Steps from block start to block start. The title, name line and print-time row of each
         ' block are merged and left without borders.
         For k = 1 To (rows_count + 4) * dt_temp.Rows.Count Step rows_count + 4
-            ws("A" & k & ":" & Chr(rs.Fields.Count - 1 + 65) & k).MergeCells = True
-            ws("A" & k & ":" & Chr(rs.Fields.Count - 1 + 65) & k).HorizontalAlignment = 3
-            ws("A" & k & ":" & Chr(rs.Fields.Count - 1 + 65) & k).Font.Size = 16
-            ws("A" & k & ":" & Chr(rs.Fields.Count - 1 + 65) & k).Font.Name = "黑体"
-            ws("A" & k & ":" & Chr(rs.Fields.Count - 1 + 65) & k).Borders.LineStyle = 0
-            ws("A" & k + 1 & ":" & Chr(rs.Fields.Count - 1 + 65) & k + 1).MergeCells = True
-            ws("A" & k + 1 & ":" & Chr(rs.Fields.Count - 1 + 65) & k + 1).Font.Size = 12
-            ws("A" & k + 1 & ":" & Chr(rs.Fields.Count - 1 + 65) & k + 1).Borders.LineStyle = 0
-            ws("A" & k + rows_count + 3 & ":" & Chr(rs.Fields.Count - 1 + 65) & k + rows_count + 3).MergeCells = True
-            ws("A" & k + rows_count + 3 & ":" & Chr(rs.Fields.Count - 1 + 65) & k + rows_count + 3).Borders.LineStyle = 0
+            ws.Range("A" & k & ":" & Chr(rs.Fields.Count - 1 + 65) & k).MergeCells = True
+            ws.Range("A" & k & ":" & Chr(rs.Fields.Count - 1 + 65) & k).HorizontalAlignment = 3
+            ws.Range("A" & k & ":" & Chr(rs.Fields.Count - 1 + 65) & k).Font.Size = 16
+            ws.Range("A" & k & ":" & Chr(rs.Fields.Count - 1 + 65) & k).Font.Name = "黑体"
+            ws.Range("A" & k & ":" & Chr(rs.Fields.Count - 1 + 65) & k).Borders.LineStyle = 0
+            ws.Range("A" & k + 1 & ":" & Chr(rs.Fields.Count - 1 + 65) & k + 1).MergeCells = True
+            ws.Range("A" & k + 1 & ":" & Chr(rs.Fields.Count - 1 + 65) & k + 1).Font.Size = 12
+            ws.Range("A" & k + 1 & ":" & Chr(rs.Fields.Count - 1 + 65) & k + 1).Borders.LineStyle = 0
+            ws.Range("A" & k + rows_count + 3 & ":" & Chr(rs.Fields.Count - 1 + 65) & k + rows_count + 3).MergeCells = True
+            ws.Range("A" & k + rows_count + 3 & ":" & Chr(rs.Fields.Count - 1 + 65) & k + rows_count + 3).Borders.LineStyle = 0
         Next
         ws.Range("A1:" & Chr(rs.Fields.Count - 1 + 65) & dt_temp.Rows.Count * (rows_count + 4)).Copy()
         ' The paste starts two columns past the last used one, which leaves one blank column. With

@@ -113,7 +113,7 @@ Partial Public Class MDIParent1
                 Next
                 rs.MoveNext()
             End While
-            xlsheet.Cells(r * (rs.RecordCount + 4) + 3 + rs.RecordCount + 1, 1) = "打印时间:" & DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss")
+            xlsheet.Cells(r * (rs.RecordCount + 4) + 3 + rs.RecordCount + 1, 1) = "打印时间:" & DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss")
             ToolStripProgressBar1.Value = r + 1
         Next
         ' The fixed totals are split across the columns and the z+4 rows so that one class block

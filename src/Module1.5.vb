@@ -23,21 +23,21 @@ Partial Module Module1
     Public Function GetExcelC(ByVal num As Integer) As String
         Dim n1, n2 As Integer
         Dim s1, s2 As String
-        ' n1 picks the leading letter and n2 the trailing one, so 30 gives 1 and 4, returning
-        ' "BE".
-        n1 = Int(num / 26)
+        ' num counts from 1 (column A). n1 picks the leading letter and n2 the trailing one, so 30
+        ' gives 1 and 4, returning "AD", and 26 gives 0 and 0, returning "Z".
+        n1 = Int((num - 1) / 26)
         n2 = num Mod 26
         s1 = ""
         s2 = ""
         If n1 = 0 Then
             s1 = ""
         Else
-            s1 = Chr(n1 + 65)
+            s1 = Chr(n1 + 64)
         End If
         If n2 = 0 Then
             s2 = "Z"
         Else
-            s2 = Chr(n2 + 65)
+            s2 = Chr(n2 + 64)
         End If
         Return s1 + s2
     End Function

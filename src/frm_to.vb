@@ -42,6 +42,8 @@ Public Class Frm_to
                         mtrs.UpdateBatch()
                     End If
                 Next
+                mtrs.Close()
+                dbexp.db_conn.Close()
             End If
         Next
         Me.Cursor = Cursors.Default

@@ -1,9 +1,9 @@
 ' Stand-in for Microsoft Excel and its interop (Microsoft.Office.Interop.Excel), a host program
 ' that is not rebuilt here: only the members that the timetable program calls. Cell values are
-' kept for real (row insert, copy and paste included); formatting is recorded and otherwise
-' ignored. Once the program makes Excel visible, each sheet's used cells are written to a UTF-8
-' CSV file in the folder "excel" of the system's temporary folder, rewritten on every later change,
-' and the file's path is printed on standard output.
+' kept for real (row insert, copy and paste, a merge keeping its first cell's value); formatting
+' is recorded and otherwise ignored. Once the program makes Excel visible, each sheet's used
+' cells are written to a UTF-8 CSV file in the folder "excel" of the system's temporary folder,
+' rewritten on every later change, and the file's path is printed on standard output.
 Imports System.Text
 Imports System.Text.RegularExpressions
 
@@ -173,12 +173,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Default Public ReadOnly Property Item(ByVal Cell1 As Object) As Range
-            Get
-                Return Range(Cell1)
-            End Get
-        End Property
-
         Private Shared Function ColumnNumber(ByVal letters As String) As Integer
             Dim n As Integer = 0
             For Each ch As Char In letters
@@ -237,8 +231,25 @@ Namespace Microsoft.Office.Interop.Excel
         Private ReadOnly kind As String
         Public ReadOnly Borders As New Borders
         Public ReadOnly Font As New Font
-        Public WrapText As Object, MergeCells As Object, HorizontalAlignment As Object, Orientation As Object
+        Public WrapText As Object, HorizontalAlignment As Object, Orientation As Object
         Public ColumnWidth As Object, RowHeight As Object
+        Private merged As Object
+
+        ''' <summary>Merging keeps the value of the range's first cell only, as Excel does.</summary>
+        Public Property MergeCells As Object
+            Get
+                Return merged
+            End Get
+            Set(ByVal value As Object)
+                merged = value
+                If Not CBool(value) Then Return
+                Dim others = sheet.Data.Keys.Where(Function(k) k \ 100000 >= r1 AndAlso k \ 100000 <= r2 AndAlso k Mod 100000 >= c1 AndAlso k Mod 100000 <= c2 AndAlso k <> _Worksheet.Key(r1, c1)).ToList()
+                For Each k In others
+                    sheet.Data.Remove(k)
+                Next
+                sheet.Changed()
+            End Set
+        End Property
 
         Friend Sub New(ByVal s As _Worksheet, ByVal row1 As Integer, ByVal col1 As Integer, ByVal row2 As Integer, ByVal col2 As Integer, ByVal k As String)
             sheet = s : r1 = row1 : c1 = col1 : r2 = row2 : c2 = col2 : kind = k

@@ -30,11 +30,18 @@ Public Class ChangeTests
     End Sub
 
     <Test>
-    Public Sub A_teacher_renamed_from_the_list_is_renamed_everywhere()
+    Public Sub A_teacher_renamed_from_the_list_is_renamed_everywhere_but_not_to_a_listed_name()
         Dim shown As Object = Nothing
+        Call New Class1 With {.path_kb = path}.MdbMyUpdata("insert into jsxmb(教师姓名,简码) values('李老师','lls')")
         Use(Of 排课系统.Frm_jsbg)(Forms.MDIParent1.教师姓名修改ToolStripMenuItem,
             Sub(f)
                 Dim row As Integer = f.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(1).Value = "教师1").Index
+                UI.When(Of 排课系统.Frm_edit_js)(Sub(ed)
+                                                   ed.TextBox1.Text = "李老师"
+                                                   ed.Button1.PerformClick()
+                                                   If Not ed.IsDisposed Then ed.Close()
+                                               End Sub)
+                UI.Invoke(f, "DataGridView1_CellContentClick", f.DataGridView1, New DataGridViewCellEventArgs(0, row))
                 UI.When(Of 排课系统.Frm_edit_js)(Sub(ed)
                                                    ed.TextBox1.Text = "赵老师"
                                                    ed.Button1.PerformClick()
@@ -43,6 +50,7 @@ Public Class ChangeTests
                 shown = f.DataGridView1.Rows(row).Cells(1).Value & f.DataGridView1.Columns(0).Width
             End Sub)
         Assert.That(shown, [Is].EqualTo("赵老师50"))
+        Assert.That(Said("该教师姓名已存在") And Cell(path, "select count(*) from jsxmb where 教师姓名='李老师'") = 1)
         Assert.That(Cell(path, "select count(*) from kcjhb where 任课教师='赵老师'"), [Is].EqualTo(1))
         Assert.That(Cell(path, "select [星期一/上午1] from kczbxm where 姓名='赵老师'"), [Is].EqualTo("班01语文"))
         Assert.That(Forms.Frm_main.ComboBox2.Items.Contains("赵老师"))

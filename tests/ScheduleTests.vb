@@ -39,6 +39,7 @@ Public Class ScheduleTests
     <Test>
     Public Sub Placing_a_lesson_fills_the_class_and_teacher_weeks_and_counts_it()
         Dim path As String = Make("place")
+        Call New Class1 With {.path_kb = path}.MdbMyUpdata("update kczbxm set [星期一/上午1]=NULL where 姓名='教师1'")
         ChooseClass("班01")
         Place(P1, "语文")
         Assert.That(Slot(P1), [Is].EqualTo("语文"))

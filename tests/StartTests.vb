@@ -29,15 +29,19 @@ Public Class StartTests
     End Sub
 
     <Test>
-    Public Sub New_refuses_a_school_name_under_four_characters()
+    Public Sub New_starts_without_a_saved_structure_and_refuses_a_school_name_under_four_characters()
+        IO.File.Delete(IO.Path.Combine(Application.StartupPath, "structure.srt"))
+        Dim days As Integer = 0
         UI.When(Of 排课系统.Frm_csh)(
             Sub(f)
                 f.TextBox1.Text = "一中"
                 f.Button1.PerformClick()
+                days = f.db_1.RowCount
                 f.Button4.PerformClick()
                 f.Close()
             End Sub)
         Forms.MDIParent1.ToolStripMenuItem2.PerformClick()
+        Assert.That(days, [Is].EqualTo(6))
         Assert.That(Said("学校名称必须大于4个汉字"))
         Assert.That(Forms.Frm_main.Visible, [Is].False)
     End Sub
