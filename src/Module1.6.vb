@@ -123,7 +123,9 @@ Partial Module Module1
     End Sub
 
     Public Function rs_table(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
-        rs_table = RsToTable(rs_param(sql, values))
+        Dim rs As ADODB.Recordset = rs_param(sql, values)
+        rs_table = RsToTable(rs)
+        rs.ActiveConnection.Close()
     End Function
 
     ''' <summary>

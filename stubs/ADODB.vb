@@ -228,6 +228,12 @@ Namespace ADODB
             End Get
         End Property
 
+        Public ReadOnly Property ActiveConnection As Connection
+            Get
+                Return conn
+            End Get
+        End Property
+
         Friend Function Current() As RowData
             If pos < 0 OrElse pos >= rows.Count Then Throw New InvalidOperationException("Either BOF or EOF is True, or the current record has been deleted.")
             Return rows(pos)
