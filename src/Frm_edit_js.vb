@@ -1,7 +1,8 @@
 Public Class Frm_edit_js
 
     Private Sub Frm_edit_js_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Label1 keeps the old name; the updates below match rows on it.
+        ' Label1 keeps the old name; the updates below match rows on it. Frm_jsbg's column 0 is its
+        ' 修改 link, so the bound 教师姓名 is column 1 and 简码 column 2.
         Me.Label1.Text = Frm_jsbg.DataGridView1.CurrentRow.Cells(1).Value
 
     End Sub
