@@ -40,11 +40,7 @@ Partial Public Class MDIParent1
     Friend WithEvents sfd1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents 自动排课ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripButton8 As System.Windows.Forms.ToolStripButton
-    ''' <summary>
-    ''' Despite its name this field is a ToolStripSeparator, so it has no split-button members or
-    ''' click behaviour.
-    ''' </summary>
-    Friend WithEvents ToolStripSplitButton1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 导出班级课程打印表按节点表ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
