@@ -196,7 +196,7 @@ Public Class Frm_csh
         End If
         '检查是否生成了课表
         If db_1.RowCount <= 0 Then
-            MsgBox("课表结构未生成，请设置课表结构和填写课表信息并按【生成】按钮", 1, "结构未生成！")
+            MsgBox("课表结构未生成，请设置课表结构和填写课表信息并按【生成】按钮", MsgBoxStyle.OkCancel, "结构未生成！")
             Exit Sub
         End If
         '检查是否排课时间全为0
@@ -209,12 +209,11 @@ Public Class Frm_csh
             Next
         Next
         If cha = 0 Then
-            MsgBox("课表结构排课时数为0，请勾选排课课时单元！", 1, "结构未生成！")
+            MsgBox("课表结构排课时数为0，请勾选排课课时单元！", MsgBoxStyle.OkCancel, "结构未生成！")
             Exit Sub
         End If
-        ' Style 52 is Yes/No with a warning icon. 7 again means No.
-        Dim but As Integer = MsgBox("课表结构排课时数为:" & cha & "/周，是否正确？", 52, "请核对")
-        If but = 7 Then Exit Sub
+        Dim but As Integer = MsgBox("课表结构排课时数为:" & cha & "/周，是否正确？", MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation, "请核对")
+        If but = MsgBoxResult.No Then Exit Sub
 
         '保存课表结构写入文件
         SFD1.Filter = "课表文件文件|*.ctb|All files|*.*"

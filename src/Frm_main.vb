@@ -157,8 +157,7 @@ Public Class Frm_main
         GroupBox3.Top = 400
 
 
-        ' 2 is FormWindowState.Maximized.
-        WindowState = 2
+        WindowState = FormWindowState.Maximized
 
         cls_xxxx = New Class1
         cls_xxxx.path_kb = path_open
@@ -884,7 +883,7 @@ Public Class Frm_main
             Dim i As Integer
             For i = 0 To cls_re.Columns.Count - 1 '******************************设标题*******************************************
                 DySht.Cells(3, i + 1) = cls_re.Columns(i).ColumnName
-                DySht.Cells(3, i + 1).Borders.LineStyle = 1
+                DySht.Cells(3, i + 1).Borders.LineStyle = Microsoft.Office.Interop.Excel.XlLineStyle.xlContinuous
                 DySht.Cells(3, i + 1).Font.Size = 10
             Next
             '*******************************************************************************
@@ -894,7 +893,7 @@ Public Class Frm_main
                 For i3 = 0 To cls_re.Columns.Count - 1
                     '--------------------------------解决分隔符的方法之一----------------------------
                     DySht.Cells(i2 + 4, i3 + 1) = Controls.Item(cls_re.Rows(i2).Item(0) & "/" & cls_re.Columns(i3).ColumnName).Text
-                    DySht.Cells(i2 + 4, i3 + 1).Borders.LineStyle = 1
+                    DySht.Cells(i2 + 4, i3 + 1).Borders.LineStyle = Microsoft.Office.Interop.Excel.XlLineStyle.xlContinuous
                     DySht.Cells(i2 + 4, i3 + 1).WrapText = True
                     DySht.Cells(i2 + 4, i3 + 1).Font.Size = 10
                     '-------------------------------------------------------------------
@@ -962,7 +961,7 @@ Public Class Frm_main
             Dim i As Integer
             For i = 0 To cls_re.Columns.Count - 1
                 DySht.Cells(3, i + 1) = cls_re.Columns(i).ColumnName
-                DySht.Cells(3, i + 1).Borders.LineStyle = 1
+                DySht.Cells(3, i + 1).Borders.LineStyle = Microsoft.Office.Interop.Excel.XlLineStyle.xlContinuous
                 DySht.Cells(3, i + 1).Font.Size = 10
             Next
             Dim i2 As Integer
@@ -972,7 +971,7 @@ Public Class Frm_main
                     ' Teacher export reads the "/教师" boxes, so it prints the grid currently shown,
                     ' not a fresh database read.
                     DySht.Cells(i2 + 4, i3 + 1) = Controls.Item(cls_re.Rows(i2).Item(0) & "/" & cls_re.Columns(i3).ColumnName & "/" & "教师").Text
-                    DySht.Cells(i2 + 4, i3 + 1).Borders.LineStyle = 1
+                    DySht.Cells(i2 + 4, i3 + 1).Borders.LineStyle = Microsoft.Office.Interop.Excel.XlLineStyle.xlContinuous
                     DySht.Cells(i2 + 4, i3 + 1).WrapText = True
                     DySht.Cells(i2 + 4, i3 + 1).Font.Size = 10
                 Next

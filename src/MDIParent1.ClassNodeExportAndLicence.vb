@@ -122,7 +122,7 @@ Partial Public Class MDIParent1
         xlsheet.Rows.RowHeight = 472.5 / (z + 4)
         ' The last column letter is built with Chr, which holds only while kbjg has at most 26
         ' fields.
-        xlsheet.Range("A1:" & Chr(rs.Fields.Count - 1 + Asc("A")) & (dt.Rows.Count * (z + 4))).Borders.LineStyle = 1
+        xlsheet.Range("A1:" & Chr(rs.Fields.Count - 1 + Asc("A")) & (dt.Rows.Count * (z + 4))).Borders.LineStyle = Excel.XlLineStyle.xlContinuous
         xlsheet.Range("A1:" & Chr(rs.Fields.Count - 1 + Asc("A")) & (dt.Rows.Count * (z + 4))).Font.Size = 10
         xlsheet.Range("A1:" & Chr(rs.Fields.Count - 1 + Asc("A")) & (dt.Rows.Count * (z + 4))).WrapText = True
 

@@ -8,12 +8,11 @@ Partial Public Class MDIParent1
     '导出到EXCEL（导出任课情况）
     Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem3.Click
         If yn_hf(str_xxmc) = False Then
-            ' 7 is the No button, so No cancels the export.
-            If MsgBox("即将导出，过程可能会花费一些时间，请等待，你是未授权用户只能导出前10个班级。是否继续？", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "导出") = 7 Then
+            If MsgBox("即将导出，过程可能会花费一些时间，请等待，你是未授权用户只能导出前10个班级。是否继续？", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "导出") = MsgBoxResult.No Then
                 Exit Sub
             End If
         Else
-            If MsgBox("即将导出，过程可能会花费一些时间，请等待，是否继续？", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "导出") = 7 Then
+            If MsgBox("即将导出，过程可能会花费一些时间，请等待，是否继续？", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "导出") = MsgBoxResult.No Then
                 Exit Sub
             End If
         End If
@@ -132,7 +131,7 @@ Partial Public Class MDIParent1
             xlsb1.Cells(3, n) = Split(xlsb1.Cells(3, n).value, "/").Last
         Next
         '画表格线
-        xlsb1.Range("A2:" & GetExcelC(dtb.Columns.Count) & (dtb.Rows.Count + 3)).Borders.LineStyle = 1
+        xlsb1.Range("A2:" & GetExcelC(dtb.Columns.Count) & (dtb.Rows.Count + 3)).Borders.LineStyle = XlLineStyle.xlContinuous
         xlsb1.Range("A2:" & GetExcelC(dtb.Columns.Count) & (dtb.Rows.Count + 3)).Font.Size = 10
 
         ' -4166 is xlVertical, so narrow columns show the course names.
@@ -178,7 +177,7 @@ Partial Public Class MDIParent1
     End Sub
     '导出课程
     Private Sub 导出班级课程计划表ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 导出班级课程计划表ToolStripMenuItem.Click
-        If MsgBox("即将导出，过程可能会花费一些时间，请等待。是否继续？", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "导出") = 7 Then
+        If MsgBox("即将导出，过程可能会花费一些时间，请等待。是否继续？", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "导出") = MsgBoxResult.No Then
             Exit Sub
         End If
 
@@ -238,7 +237,7 @@ Partial Public Class MDIParent1
     End Sub
     '导出老师任课情况
     Private Sub 导出教师任课情况表ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 导出教师任课情况表ToolStripMenuItem.Click
-        If MsgBox("即将导出，过程可能会花费一些时间，请等待。是否继续？", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "导出") = 7 Then
+        If MsgBox("即将导出，过程可能会花费一些时间，请等待。是否继续？", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "导出") = MsgBoxResult.No Then
             Exit Sub
         End If
         Me.Cursor = Cursors.WaitCursor

@@ -81,7 +81,7 @@ Partial Public Class MDIParent1
         exlsheet.Rows.RowHeight = 472.5 / (fields + 4)
         ' Chr turns the field count into a single last-column letter, e.g. 8 fields gives "H", so
         ' this addressing only reaches up to 26 columns.
-        exlsheet.Range("A1:" & Chr(rs1.Fields.Count - 1 + Asc("A")) & rs.RecordCount * (fields + 4)).Borders.LineStyle = 1
+        exlsheet.Range("A1:" & Chr(rs1.Fields.Count - 1 + Asc("A")) & rs.RecordCount * (fields + 4)).Borders.LineStyle = Microsoft.Office.Interop.Excel.XlLineStyle.xlContinuous
         exlsheet.Range("A1:" & Chr(rs1.Fields.Count - 1 + Asc("A")) & rs.RecordCount * (fields + 4)).Font.Size = 10
         exlsheet.Range("A1:" & Chr(rs1.Fields.Count - 1 + Asc("A")) & rs.RecordCount * (fields + 4)).WrapText = True
         ' i steps through block start rows; i+1 is the name line and i+fields+3 the print-time
@@ -178,7 +178,7 @@ Partial Public Class MDIParent1
         ' columns without halving.
         exlsheet.Columns.ColumnWidth = 113 / rs1.Fields.Count
         exlsheet.Rows.RowHeight = 472.5 / (fields + 4)
-        exlsheet.Range("A1:" & Chr(rs1.Fields.Count - 1 + Asc("A")) & rs.RecordCount * (fields + 4)).Borders.LineStyle = 1
+        exlsheet.Range("A1:" & Chr(rs1.Fields.Count - 1 + Asc("A")) & rs.RecordCount * (fields + 4)).Borders.LineStyle = Microsoft.Office.Interop.Excel.XlLineStyle.xlContinuous
         exlsheet.Range("A1:" & Chr(rs1.Fields.Count - 1 + Asc("A")) & rs.RecordCount * (fields + 4)).Font.Size = 10
         exlsheet.Range("A1:" & Chr(rs1.Fields.Count - 1 + Asc("A")) & rs.RecordCount * (fields + 4)).WrapText = True
         For i = 1 To (fields + 4) * rs.RecordCount Step fields + 4

@@ -197,7 +197,7 @@ a1:
         ws.Rows.RowHeight = 472.5 / (rows_count + 4)
         ' Chr(count-1+65) gives the last column letter, so this only addresses up to 26 fields (A
         ' to Z).
-        ws.Range("A1:" & Chr(rs.Fields.Count - 1 + 65) & dt_temp.Rows.Count * (rows_count + 4)).Borders.LineStyle = 1
+        ws.Range("A1:" & Chr(rs.Fields.Count - 1 + 65) & dt_temp.Rows.Count * (rows_count + 4)).Borders.LineStyle = Excel.XlLineStyle.xlContinuous
         ws.Range("A1:" & Chr(rs.Fields.Count - 1 + 65) & dt_temp.Rows.Count * (rows_count + 4)).Font.Size = 10
         ws.Range("A1:" & Chr(rs.Fields.Count - 1 + 65) & dt_temp.Rows.Count * (rows_count + 4)).WrapText = True
         ' Steps from block start to block start. The title, name line and print-time row of each

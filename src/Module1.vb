@@ -24,13 +24,12 @@ Partial Module Module1
         Dim colIndex, rowIndex, cellIndex As Integer
         For colIndex = 0 To tb_.ColumnCount - 1
             sheet.Cells(2, colIndex + 1) = tb_.Columns(colIndex).Name
-            ' LineStyle 1 is xlContinuous, a thin solid border on every filled cell.
-            sheet.Cells(2, colIndex + 1).Borders.LineStyle = 1
+            sheet.Cells(2, colIndex + 1).Borders.LineStyle = Excel.XlLineStyle.xlContinuous
         Next
         For rowIndex = 0 To tb_.RowCount - 1
             For cellIndex = 0 To tb_.Columns.Count - 1
                 sheet.Cells(rowIndex + 3, cellIndex + 1) = tb_.Rows(rowIndex).Cells(cellIndex).Value
-                sheet.Cells(rowIndex + 3, cellIndex + 1).Borders.LineStyle = 1
+                sheet.Cells(rowIndex + 3, cellIndex + 1).Borders.LineStyle = Excel.XlLineStyle.xlContinuous
             Next
         Next
         ' Excel is shown only once filling ends; the workbook is left open and unsaved for the
