@@ -14,7 +14,6 @@ Public Class Frm_edit_js
      
         aClass.path_kb = path_open
         Dim dt As DataTable
-        Dim str1 As String()
         If Trim(Me.TextBox1.Text) = "" Then
             MsgBox("教师姓名不能为空！", MsgBoxStyle.Question + MsgBoxStyle.OkCancel + MsgBoxStyle.Critical, "不能为空")
             Exit Sub

@@ -323,7 +323,7 @@ Public Class Frm_main
 
         If yn_move Then
             Dim mycon As New ADODB.Connection()
-            Dim myrs As New ADODB.Recordset()
+            Dim myrs As ADODB.Recordset
             mycon.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & path_open)
 
             myrs = New Recordset
@@ -439,15 +439,12 @@ Public Class Frm_main
         End If
 
 
-        Dim n As Integer
         Dim cls_jg As New Class1
         Dim js_zxs As Integer = 0
         cls_jg.path_kb = path_open
-        re_bjkb = New ADODB.Recordset
         ' re_bjkb stays open on the form, and placing or cancelling writes through it; it must be
         ' loaded before either runs.
         re_bjkb = cls_jg.db_recordset("select * from kczb where 班级名称='" & sql_str(ComboBox1.Text) & "'")
-        n = 0
         Dim str_fls() As String = str_fileds.Split(",")
         For i = 0 To str_fls.Length - 2
             ' A null or empty field counts as free; the counter shows how many slots are filled
@@ -570,7 +567,6 @@ Public Class Frm_main
                 MsgBox("该课程已排课时等于周课时数，不能再排课此课程！", MsgBoxStyle.Critical, "课时已排完！")
             Else
                 Dim cls_re As Recordset
-                Dim cls_re1 As Recordset
                 Dim cls_jg As Class1
                 cls_jg = New Class1
                 cls_jg.path_kb = path_open
@@ -737,7 +733,6 @@ Public Class Frm_main
         Dim str_b As Button
 
         For i = 0 To str_fls.Length - 2
-            str_b = New Button
             str_b = Controls.Item(str_fls(i))
             str_b.FlatStyle = FlatStyle.Standard
         Next

@@ -13,7 +13,6 @@ Partial Public Class MDIParent1
         Dim y As Integer
         Dim jj As Integer
         Dim z As Integer
-        Dim x As Integer
         Dim t As Integer
         Dim m As String
         Dim shuliang As Integer

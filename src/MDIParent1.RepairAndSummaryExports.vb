@@ -66,7 +66,6 @@ Partial Public Class MDIParent1
     ''' </summary>
     Private Sub greate_jskb()
         Dim db As New Class1
-        db = New Class1
         db.path_kb = path_open
         Dim rs_js_mc As Recordset
         ' Shared lessons marked 公共 get no teacher row here, and they are skipped again further

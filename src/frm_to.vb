@@ -25,7 +25,6 @@ Public Class Frm_to
                 ' quotes are doubled for the SQL literal.
                 dbexp.MdbMyUpdata("delete from kcjhb where 班级='" & Replace(CStr(clb.Items(i)), "'", "''") & "'")
                 Dim mtrs As ADODB.Recordset
-                mtrs = New ADODB.Recordset
                 mtrs = dbexp.db_recordset("select * from kcjhb")
                 For j = 0 To Frm_bjkc.DGV.Rows.Count - 1
                     ' Rows with a blank course are skipped.
