@@ -299,15 +299,15 @@ Public Class Frm_main
         Next
         Label7.Text = "已排：" & clr_fs
 
-        Dim sql As String
+        Dim js_name As String
         If Not clr_kbi.Text = "" Then
             Dim cls As New Class1
             Dim cls_re As Recordset
             cls.path_kb = path_open
             cls_re = cls.db_recordset("select * from kcjhb where 班级='" & sql_str(ComboBox1.Text) & "' and 开设课程='" & sql_str(clr_kbi.Text) & "'")
-            sql = cls_re.Fields("任课教师").Value.ToString
+            js_name = cls_re.Fields("任课教师").Value.ToString
             cls.db_conn.Close()
-            ComboBox2.Text = sql
+            ComboBox2.Text = js_name
         End If
 
         For i = 0 To str_f.Length - 2
@@ -342,7 +342,7 @@ Public Class Frm_main
             ' Only an occupied target has a teacher to move back. For an empty target, ComboBox2
             ' was not changed and still names an unrelated teacher, so it must not be checked or
             ' written. Nor is a 公共 target's, which has no teacher row.
-            If clr_kbi.Text <> "" And sql <> "公共" Then
+            If clr_kbi.Text <> "" And js_name <> "公共" Then
                 myrs = New Recordset
                 myrs.CursorLocation = CursorLocationEnum.adUseClient
                 myrs.Open("select * from kczbxm where 姓名='" & sql_str(ComboBox2.Text) & "'", mycon, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockBatchOptimistic)
@@ -375,7 +375,7 @@ Public Class Frm_main
                 myrs.Update(str_s_clr_name, "")
                 myrs.UpdateBatch(AffectEnum.adAffectAll)
             End If
-            If Not clr_kbi.Text = "" And sql <> "公共" Then
+            If Not clr_kbi.Text = "" And js_name <> "公共" Then
                 myrs = New Recordset
                 myrs.CursorLocation = CursorLocationEnum.adUseClient
                 myrs.Open("select * from kczbxm where 姓名='" & sql_str(ComboBox2.Text) & "'", mycon, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockBatchOptimistic)
@@ -478,15 +478,15 @@ Public Class Frm_main
             ' (Button3_Click).
             str_crl_name = clr_kbi.Name
             str_clr_text = clr_kbi.Text
-            Dim sql As String = ComboBox2.Text
+            Dim js_name As String = ComboBox2.Text
             If clr_kbi.Text <> "" Then
                 Dim cls As New Class1
                 Dim cls_re As Recordset
                 cls.path_kb = path_open
                 cls_re = cls.db_recordset("select * from kcjhb where 班级='" & sql_str(ComboBox1.Text) & "' and 开设课程='" & sql_str(clr_kbi.Text) & "'")
-                sql = cls_re.Fields("任课教师").Value.ToString
+                js_name = cls_re.Fields("任课教师").Value.ToString
                 cls.db_conn.Close()
-                ComboBox2.Text = sql
+                ComboBox2.Text = js_name
                 ' Swapping is offered only from an occupied slot.
                 Button7.Enabled = True
             Else
@@ -535,7 +535,7 @@ Public Class Frm_main
 
             ' Snapshot of the swap source. It is taken on every right-click, so the swap source is
             ' always the last right-clicked slot. Its teacher is the plan's, as ComboBox2 lists no 公共.
-            str_s_js_name = sql
+            str_s_js_name = js_name
             str_s_clr_name = clr_kbi.Name
             str_s_clr_text = clr_kbi.Text
             str_s_jb_name = ComboBox1.Text
