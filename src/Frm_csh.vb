@@ -235,10 +235,8 @@ Public Class Frm_csh
             Dim sql_create As String
             '创建课表节点表
             sql_create = "Create TABLE [kbjg]([星期] TEXT(50))"
-            Dim sql_insert2 As String = ""
             cls_kbjg.MdbMyUpdata(sql_create)
             For structure_i As Integer = 1 To db_1.Columns.Count - 1
-                sql_insert2 = sql_insert2 & db_1.Columns(structure_i).Name & ","
                 sql_create = "alter table [kbjg] add column [" & db_1.Columns(structure_i).Name & "] BIT"
                 cls_kbjg.MdbMyUpdata(sql_create)
             Next
