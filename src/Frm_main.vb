@@ -730,11 +730,11 @@ Public Class Frm_main
 
     Private Sub crl_back()
         Dim str_fls() As String = str_fileds.Split(",")
-        Dim str_b As Button
+        Dim bnt_b As Button
 
         For i = 0 To str_fls.Length - 2
-            str_b = Controls.Item(str_fls(i))
-            str_b.FlatStyle = FlatStyle.Standard
+            bnt_b = Controls.Item(str_fls(i))
+            bnt_b.FlatStyle = FlatStyle.Standard
         Next
     End Sub
 
