@@ -15,7 +15,6 @@ Partial Public Class MDIParent1
         Dim z As Integer
         Dim t As Integer
         Dim m As String
-        Dim shuliang As Integer
         Dim ts As Class1 = New Class1()
         ts.path_kb = path_open
         Dim rs As ADODB.Recordset
@@ -46,8 +45,6 @@ Partial Public Class MDIParent1
         Next
         dt.AcceptChanges()
 
-        Dim dt_AllKids As DataTable = dt
-        shuliang = dt_AllKids.Rows.Count
         ' The connection is closed before any early exit below, so the next click can open it
         ' again.
         temp_conn.Close()

@@ -103,7 +103,6 @@ a1:
         Dim cls1 As New Class1
         cls1.path_kb = path_open
         Dim rows_count As Integer
-        Dim rows_count_old As Integer
         Dim rs As ADODB.Recordset
         Dim dt As DataTable
         Dim dt_temp As DataTable
@@ -132,7 +131,6 @@ a1:
         Next
         dt_temp.AcceptChanges()
         dt = dt_temp
-        rows_count_old = dt.Rows.Count
         temp_conn.Close()
         ' When nothing changed, this exits before the authorization check and before Excel is
         ' started.
